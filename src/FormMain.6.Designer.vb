@@ -1,0 +1,52 @@
+Partial Class FormMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CB73 As System.Windows.Forms.Label
+    Friend WithEvents CB72 As System.Windows.Forms.Label
+    Friend WithEvents CB71 As System.Windows.Forms.Label
+    Friend WithEvents CB90 As System.Windows.Forms.Label
+    Friend WithEvents CB89 As System.Windows.Forms.Label
+    Friend WithEvents CB88 As System.Windows.Forms.Label
+    Friend WithEvents CB87 As System.Windows.Forms.Label
+    Friend WithEvents CB86 As System.Windows.Forms.Label
+    Friend WithEvents CB85 As System.Windows.Forms.Label
+    Friend WithEvents CB84 As System.Windows.Forms.Label
+    Friend WithEvents CB83 As System.Windows.Forms.Label
+    Friend WithEvents CB82 As System.Windows.Forms.Label
+    Friend WithEvents CB81 As System.Windows.Forms.Label
+    Friend WithEvents CheckBoxCoupler34 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxCoupler35 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxCoupler36 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxCoupler37 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxCoupler38 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents LabelShortReleaseFolder As System.Windows.Forms.Label
+    Friend WithEvents CheckBoxShortRelease As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxNormalRelease As System.Windows.Forms.CheckBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents LabelNormalReleaseFolder As System.Windows.Forms.Label
+    Friend WithEvents LabelDuration As System.Windows.Forms.Label
+    Friend WithEvents TextBoxShortDuration As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxMediumDuration As System.Windows.Forms.TextBox
+    Friend WithEvents Panel14 As System.Windows.Forms.Panel
+    Friend WithEvents CheckBoxEnclosurePage As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxWindPage As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxControlPage As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxKeyboardPage As System.Windows.Forms.CheckBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents menuShortMediumNormalRelease As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LabelGrid As System.Windows.Forms.Label
+    Friend WithEvents TrackBarGrid As System.Windows.Forms.TrackBar
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Panel15 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBoxToePiston As System.Windows.Forms.PictureBox
+    Friend WithEvents NumericGenerals As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents PictureBoxRound As System.Windows.Forms.PictureBox
+    Friend WithEvents RadioButtonGenToePISTON As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonGenButtonID24 As System.Windows.Forms.RadioButton
+    Friend WithEvents PictureBoxDivRect As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBoxDivRound As System.Windows.Forms.PictureBox
+    Friend WithEvents RadioButtonDivRoundID28 As System.Windows.Forms.RadioButton
+End Class

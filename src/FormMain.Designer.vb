@@ -1,0 +1,59 @@
+Partial Class FormMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button_create_ODF As System.Windows.Forms.Button
+    Friend WithEvents PanelRank As System.Windows.Forms.Panel
+    Friend WithEvents Button_Save_ODF As System.Windows.Forms.Button
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents RadioButtonSwell As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonGreat As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonPositive As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonPedal As System.Windows.Forms.RadioButton
+    Friend WithEvents PanelConsole As System.Windows.Forms.Panel
+    Friend WithEvents CheckBox_Add_Swell As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Add_Pedal As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Add_Positive As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox_Add_Great As System.Windows.Forms.CheckBox
+    Friend WithEvents PanelParamStop As System.Windows.Forms.Panel
+    Friend WithEvents LabelEditedStop As System.Windows.Forms.Label
+    Friend WithEvents Labelvolume36 As System.Windows.Forms.Label
+    Friend WithEvents TrackBarVolume36 As System.Windows.Forms.TrackBar
+    Friend WithEvents LabelVolume96 As System.Windows.Forms.Label
+    Friend WithEvents TrackBarVolume96 As System.Windows.Forms.TrackBar
+    Friend WithEvents TrackBarReverb As System.Windows.Forms.TrackBar
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents LabelReverb As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxPitch36 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxPitch96 As System.Windows.Forms.TextBox
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents TrackBarTuningError As System.Windows.Forms.TrackBar
+    Friend WithEvents LabelTuningError As System.Windows.Forms.Label
+    Friend WithEvents Panel8 As System.Windows.Forms.Panel
+    Friend WithEvents TextBoxKeySwell As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxKeyPedal As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxKeyGreat As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxKeyPosit As System.Windows.Forms.TextBox
+    Friend WithEvents Button_Edit_ODF As System.Windows.Forms.Button
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents menu_Files As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuOpenPersonalTemplate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuOpenDefaultTemplate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuQuit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Panel9 As System.Windows.Forms.Panel
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxSampleSet As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents CheckBoxMediumRelease As System.Windows.Forms.CheckBox
+    Friend WithEvents TextBoxKeyChoir As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBox_Add_Choir As System.Windows.Forms.CheckBox
+    Friend WithEvents RadioButtonChoir As System.Windows.Forms.RadioButton
+
+End Class
