@@ -1,6 +1,6 @@
 Imports System.Threading
 
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+<Assembly: CollectionBehavior(CollectionBehavior.CollectionPerAssembly)>
 
 ''' <summary>
 ''' Starts the program once, as its own start does (My.MyApplication: splash, then FormMain), on a
@@ -10,15 +10,19 @@ Public NotInheritable Class ProgramHost
 
     Private Shared uiThread As Thread
     Private Shared uiForm As Form
+    Private Shared hostRoot As String
+
+    ''' <summary>Whether FormPaths was open over the main window right after the start.</summary>
+    Public Shared FormPathsShownAtStart As Boolean
 
     ''' <summary>The folder the program runs from (Application.StartupPath).</summary>
     Public Shared ReadOnly Property StartupPath As String
         Get
-            Return Path.GetDirectoryName(GetType(Global.Ralvolia.FormMain).Assembly.Location)
+            Return Application.StartupPath
         End Get
     End Property
 
-    ''' <summary>A new user: no folder files in data\, no licence key.</summary>
+    ''' <summary>Starts as a new user: no folder files in data\, no licence key.</summary>
     Public Shared Sub Start()
         If uiThread IsNot Nothing Then Exit Sub
         Dim dataFolder As String = Path.Combine(StartupPath, "data")
@@ -33,15 +37,14 @@ Public NotInheritable Class ProgramHost
             uiForm = OpenForms().FirstOrDefault(Function(f) TypeOf f Is Global.Ralvolia.FormMain AndAlso f.IsHandleCreated AndAlso f.Visible)
         Loop
         If uiForm Is Nothing Then Throw New TimeoutException("FormMain did not show")
-        ' Load and Shown run before these two calls come back.
+        ' Load and Shown have run when these two calls come back.
         uiForm.Invoke(New Action(Sub() Application.DoEvents()))
         uiForm.Invoke(New Action(Sub() Application.DoEvents()))
+        FormPathsShownAtStart = OnUi(Function() Global.Ralvolia.My.MyProject.Forms.FormPaths.Visible)
     End Sub
 
     Public Shared Function OpenForms() As List(Of Form)
-        SyncLock GetType(ProgramHost)
-            Return Application.OpenForms.Cast(Of Form)().ToList()
-        End SyncLock
+        Return Application.OpenForms.Cast(Of Form)().ToList()
     End Function
 
     ''' <summary>Runs a step on the UI thread.</summary>
@@ -75,7 +78,7 @@ Public NotInheritable Class ProgramHost
                                             For Each f As Form In OpenForms()
                                                 If Not before.Contains(f) AndAlso f.Modal AndAlso f.Visible Then
                                                     before.Add(f)
-                                                    seen.Add(f.Text & ": " & String.Join(" ", f.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                                                    seen.Add(f.Text & ": " & String.Join(" ", AllControls(f).Select(Function(c) c.Text)))
                                                     answer(f)
                                                 End If
                                             Next
@@ -91,9 +94,69 @@ Public NotInheritable Class ProgramHost
         Return seen
     End Function
 
-    ''' <summary>Closes a message box or dialog with OK.</summary>
-    Public Shared Sub PressOk(ByVal dialog As Form)
-        dialog.DialogResult = DialogResult.OK
+    ''' <summary>Clicks the window's button that shows this text (OK, Open, Save, Yes...).</summary>
+    Public Shared Sub Press(ByVal dialog As Form, ByVal buttonText As String)
+        AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text = buttonText).PerformClick()
     End Sub
+
+    ''' <summary>Closes a message box with OK.</summary>
+    Public Shared Sub PressOk(ByVal dialog As Form)
+        Press(dialog, "OK")
+    End Sub
+
+    ''' <summary>In a file dialog: types the file name, then clicks Open or Save.</summary>
+    Public Shared Sub TypeFileName(ByVal dialog As Form, ByVal fileName As String)
+        AllControls(dialog).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+        AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+    End Sub
+
+    Public Shared Function AllControls(ByVal parent As Control) As List(Of Control)
+        Dim found As New List(Of Control)
+        For Each child As Control In parent.Controls
+            found.Add(child)
+            found.AddRange(AllControls(child))
+        Next
+        Return found
+    End Function
+
+    ''' <summary>Raises a control's own MouseDown, Click and MouseUp, as a mouse click does.</summary>
+    Public Shared Sub Click(ByVal target As Control, Optional ByVal button As MouseButtons = MouseButtons.Left)
+        Dim args As New MouseEventArgs(button, 1, 1, 1, 0)
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        GetType(Control).GetMethod("OnMouseDown", flags).Invoke(target, {args})
+        GetType(Control).GetMethod("OnClick", flags).Invoke(target, {EventArgs.Empty})
+        GetType(Control).GetMethod("OnMouseUp", flags).Invoke(target, {args})
+    End Sub
+
+    ''' <summary>
+    ''' The host folders of this run, chosen once in FormPaths as a user does: each search button,
+    ''' its folder picked in the folder dialog, then the close button. Returns their root.
+    ''' </summary>
+    Public Shared Function HostFolders() As String
+        If hostRoot IsNot Nothing Then Return hostRoot
+        Start()
+        hostRoot = NewHostFolders()
+        Dim paths = OnUi(Function() Global.Ralvolia.My.MyProject.Forms.FormPaths)
+        Dim chooseIn = Sub(button As Button, folder As String)
+                           OnUi(Sub() paths.FolderBrowser1.SelectedPath = Path.Combine(hostRoot, folder))
+                           AnswerDialogs(Sub() button.PerformClick(), Sub(d) Press(d, "OK"))
+                       End Sub
+        OnUi(Sub() paths.Show())
+        chooseIn(paths.ButtonSearch_Package, "OrganInstallationPackages")
+        chooseIn(paths.ButtonSearch_Custom, "CustomOrganDefinitions")
+        OnUi(Sub() paths.Button_closeForm2.PerformClick())
+        Return hostRoot
+    End Function
+
+    ''' <summary>
+    ''' A new host folder tree: OrganInstallationPackages and CustomOrganDefinitions under a fresh
+    ''' temp folder. Returns its root.
+    ''' </summary>
+    Public Shared Function NewHostFolders() As String
+        Dim root As String = Path.Combine(Path.GetTempPath(), "ralvolia-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(root, "OrganInstallationPackages"))
+        Directory.CreateDirectory(Path.Combine(root, "CustomOrganDefinitions"))
+        Return root
+    End Function
 
 End Class
