@@ -173,6 +173,7 @@ Partial Public Class FormMain
         Next
 
         'Load defaut style and sub-style for Drawstops
+        section = "CONSOLE"
         entry = "drawstopStyle"
         default_value = "0"
         knobSelectedStyle = read_ini(file, section, entry, default_value)

@@ -212,14 +212,6 @@ Partial Public Class FormMain
     Private Sub write_rank(ByVal rankID As Integer, ByVal rankName As String, ByVal rankNumber As Integer, ByVal idxman As Integer, ByVal rank As Integer)
     End Sub
 
-    ' COD writer: empty until the COD settings issue lands.
-    Private Sub write_Objects_Locations()
-    End Sub
-
-    ' Sound: empty until the sound issue lands.
-    Private Sub play_pipe(ByVal idxman As Integer, ByVal rank As Integer)
-    End Sub
-
 #End Region
 
 End Class
