@@ -78,7 +78,7 @@ Public NotInheritable Class ProgramHost
                                             For Each f As Form In OpenForms()
                                                 If Not before.Contains(f) AndAlso f.Modal AndAlso f.Visible Then
                                                     before.Add(f)
-                                                    seen.Add(f.Text & ": " & String.Join(" ", AllControls(f).Select(Function(c) c.Text)))
+                                                    seen.Add(f.Text & ": " & MessageText(f) & String.Join(" ", AllControls(f).Select(Function(c) c.Text)))
                                                     answer(f)
                                                 End If
                                             Next
@@ -92,6 +92,12 @@ Public NotInheritable Class ProgramHost
                  End Try
              End Sub)
         Return seen
+    End Function
+
+    ''' <summary>The text a message box shows (Mono draws it on the box, not in a control).</summary>
+    Private Shared Function MessageText(ByVal dialog As Form) As String
+        Dim field = dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Return If(field Is Nothing, "", CStr(field.GetValue(dialog)) & " ")
     End Function
 
     ''' <summary>Clicks the window's button that shows this text (OK, Open, Save, Yes...).</summary>
