@@ -56,6 +56,9 @@ Partial Public Class FormMain
         For i = 0 To nbr_of_couplers
             coupler(i).forcedX = 0 : coupler(i).forcedY = 0 : coupler(i).controlStyleID = 2
         Next
+        For Each couplerBox As CheckBox In PanelCouplers.Controls
+            couplerBox.Checked = False
+        Next
         NumericPedal.Value = 0 : NumericGreat.Value = 0 : NumericSwell.Value = 0
         NumericPositive.Value = 0 : NumericChoir.Value = 0
 
