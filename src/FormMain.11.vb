@@ -626,7 +626,7 @@ ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanelParamStop.Paint
                     RadioButtonTranspo3.Checked = True
                 Case 700
                     RadioButtonTranspo5.Checked = True
-                Case 1100
+                Case 1000
                     RadioButtonTranspo7.Checked = True
                 Case 1200
                     RadioButtonOctaveUp.Checked = True
