@@ -1,12 +1,14 @@
 Imports System.Threading
 
 <Assembly: CollectionBehavior(CollectionBehavior.CollectionPerAssembly)>
+<Assembly: AssemblyFixture(GetType(ProgramHost))>
 
 ''' <summary>
 ''' Starts the program once, as its own start does (My.MyApplication: splash, then FormMain), on a
 ''' UI thread shared by every test, and runs test steps on that thread.
 ''' </summary>
 Public NotInheritable Class ProgramHost
+    Implements IDisposable
 
     Private Shared uiThread As Thread
     Private Shared uiForm As Form
@@ -41,6 +43,13 @@ Public NotInheritable Class ProgramHost
         uiForm.Invoke(New Action(Sub() Application.DoEvents()))
         uiForm.Invoke(New Action(Sub() Application.DoEvents()))
         FormPathsShownAtStart = OnUi(Function() Global.Ralvolia.My.MyProject.Forms.FormPaths.Visible)
+    End Sub
+
+    ''' <summary>After the last test: the program ends as when its last window closes.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If uiForm Is Nothing Then Exit Sub
+        uiForm.BeginInvoke(New Action(Sub() Application.Exit()))
+        uiThread.Join(10000)
     End Sub
 
     Public Shared Function OpenForms() As List(Of Form)
