@@ -110,6 +110,23 @@ Public NotInheritable Class ProgramHost
         AllControls(dialog).OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' In Mono's folder dialog: opens My Computer, then the disk and each folder of the path in the
+    ''' tree, selects the last one, then clicks OK.
+    ''' </summary>
+    Public Shared Sub ChooseFolder(ByVal dialog As Form, ByVal folder As String)
+        Dim tree As TreeView = AllControls(dialog).OfType(Of TreeView)().First()
+        Dim node As TreeNode = tree.Nodes.Cast(Of TreeNode)().Concat(tree.Nodes(0).Nodes.Cast(Of TreeNode)()).First(Function(n) n.Text = "My Computer")
+        node.Expand()
+        node = node.Nodes.Cast(Of TreeNode)().First(Function(n) CStr(n.Tag) = "/")
+        For Each part As String In folder.Split("/"c).Where(Function(p) p <> "")
+            node.Expand()
+            node = node.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = part)
+        Next
+        tree.SelectedNode = node
+        Press(dialog, "OK")
+    End Sub
+
     Public Shared Function AllControls(ByVal parent As Control) As List(Of Control)
         Dim found As New List(Of Control)
         For Each child As Control In parent.Controls

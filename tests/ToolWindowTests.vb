@@ -1,0 +1,221 @@
+Imports System.Text.RegularExpressions
+Imports Ralvolia
+
+Public Class ToolWindowTests
+
+    ''' <summary>The program's default form instances; they belong to the UI thread, so read this in OnUi.</summary>
+    Private Shared ReadOnly Property Forms As Global.Ralvolia.My.MyProject.MyForms
+        Get
+            Return Global.Ralvolia.My.MyProject.Forms
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub PreviewShowsTheCreatedOrganAndAMovedDrawstopLandsInTheNextCodf()
+        Assert.SkipWhen(Global.Ralvolia.My.Resources.Resources.definition_des_Tabs Is Nothing, "CREATE_ODF_ needs the CODF fragments of My.Resources (issue 4)")
+        ProgramHost.OnUi(Sub()
+                             ProgramHost.Main.MenuOpenDefaultTemplate.PerformClick()
+                             ProgramHost.Click(ProgramHost.Main.cb01)
+                             ProgramHost.Main.Button_create_ODF.PerformClick()
+                             ProgramHost.Main.ButtonFastControl.PerformClick()
+                         End Sub)
+        Dim preview = ProgramHost.OnUi(Function() Forms.FastControl)
+        Dim pieces = ProgramHost.OnUi(Function() preview.Controls.OfType(Of PictureBox)().ToList())
+        Dim knob = pieces.First(Function(p) p.AccessibleName = "DRAWSTOP" AndAlso CInt(p.Tag) = 1)
+        Assert.True(ProgramHost.OnUi(Function() preview.Visible))
+        Assert.Equal(New Point(structures.stopKnob(0).x, structures.stopKnob(0).y), knob.Location)
+        Assert.Equal(structures.stopKnob(0).displayedName, knob.Name)
+        Assert.Equal(2, pieces.Where(Function(p) p.AccessibleName = "MANUAL").Count())
+
+        Dim movedY As Integer = structures.stopKnob(0).y + structures.Grid
+        ProgramHost.OnUi(Sub()
+                             preview.MoveDrawstopDown.PerformClick()
+                             preview.CloseTheWindowToolStripMenuItem1.PerformClick()
+                             ProgramHost.Main.Button_create_ODF.PerformClick()
+                         End Sub)
+        Dim codf As String = ProgramHost.OnUi(Function() Forms.FormODF.RTB.Text)
+        Assert.Equal(movedY.ToString, Regex.Match(codf, "<stop>[\s\S]*?<CustomDisplay1_PosPixels_Y>(-?\d+)<").Groups(1).Value)
+    End Sub
+
+    <Fact>
+    Public Sub TuningResultOf415Against440IsAddedToTheActiveStopsPitchBoxes()
+        ProgramHost.OnUi(Sub()
+                             ProgramHost.Main.MenuOpenDefaultTemplate.PerformClick()
+                             ProgramHost.Click(ProgramHost.Main.cb01)
+                             ProgramHost.Main.ButtonTuningTool.PerformClick()
+                         End Sub)
+        Dim active = ProgramHost.OnUi(Function() structures.stopRank(ProgramHost.Main.activeManual, 0))
+        Dim tuning = ProgramHost.OnUi(Function() Forms.FormTuning)
+        Assert.True(ProgramHost.OnUi(Function() tuning.Visible))
+        ProgramHost.OnUi(Sub()
+                             tuning.NumericUpDown1.Value = 415
+                             tuning.NumericUpDown2.Value = 440
+                         End Sub)
+        Assert.Equal("102", ProgramHost.OnUi(Function() tuning.LabelResult.Text))
+
+        ProgramHost.OnUi(Sub() tuning.Menu_ResultInDetune36And96.PerformClick())
+        Assert.Equal((active.pitch36 + 102).ToString, ProgramHost.OnUi(Function() ProgramHost.Main.TextBoxPitch36.Text))
+        Assert.Equal(active.pitch36 + 102, ProgramHost.OnUi(Function() structures.stopRank(ProgramHost.Main.activeManual, 0).pitch36))
+        Assert.Equal(active.pitch96 + 102, ProgramHost.OnUi(Function() structures.stopRank(ProgramHost.Main.activeManual, 0).pitch96))
+    End Sub
+
+    <Fact>
+    Public Sub APackageDefinitionFileFillsThePatternMakerAndAddThisSetWritesARequiredSection()
+        Dim folder As String = Path.Combine(ProgramHost.HostFolders(), "OrganInstallationPackages", "001234")
+        Directory.CreateDirectory(folder)
+        File.WriteAllLines(Path.Combine(folder, "packageID001234.InstallationPackageDefinition.Hauptwerk.xml"),
+                           {"<?xml version=""1.0"" encoding=""UTF-8""?>", "<Hauptwerk FileFormat=""InstallationPackageDefinition"" FileFormatVersion=""4.0"">",
+                            "<_General>", vbTab & "<Name>Test Organ</Name>", vbTab & "<ShortName>Test</ShortName>", vbTab & "<SupplierName>Test Supplier</SupplierName>",
+                            vbTab & "<PackageSupplierID>77</PackageSupplierID>", vbTab & "<PackageVersion>1.2.3</PackageVersion>", "</_General>", "</Hauptwerk>"})
+        ProgramHost.OnUi(Sub() ProgramHost.Main.CreateIniFileToolStripMenuItem.PerformClick())
+        Dim maker = ProgramHost.OnUi(Function() Forms.FormCreatePat)
+        Assert.True(ProgramHost.OnUi(Function() maker.Visible))
+        ProgramHost.AnswerDialogs(Sub() maker.ButtonSelectSampleSet.PerformClick(), Sub(dialog) ProgramHost.ChooseFolder(dialog, folder))
+        Assert.Equal({"001234", "Test Organ", "Test", "77", "Test Supplier", "1.2.3"},
+                     ProgramHost.OnUi(Function() {maker.TextBox_iPackageID, maker.TextBox_iName, maker.TextBox_iShortName, maker.TextBox_iSupplierID, maker.TextBox_iSupplierName, maker.TextBox_iVersion}.Select(Function(t) t.Text).ToArray()))
+
+        Dim setNumber As Integer = ProgramHost.OnUi(Function() ProgramHost.Main.iSetCounter)
+        ProgramHost.OnUi(Sub() maker.Button_AddThisSet.PerformClick())
+        Assert.Contains("[required" & setNumber.ToString("00") & "]" & vbLf & "PackageID=001234" & vbLf & "Name=Test Organ" & vbLf & "ShortName=Test" & vbLf &
+                        "SupplierID=77" & vbLf & "SupplierName=Test Supplier" & vbLf & "MinimumVersion=1.2.3" & vbLf, ProgramHost.OnUi(Function() maker.iniRTB.Text))
+        Assert.Equal(setNumber + 1, ProgramHost.OnUi(Function() ProgramHost.Main.iSetCounter))
+    End Sub
+
+    <Fact>
+    Public Sub ACustomImageBecomesBackgroundSixAndSetsTheScreenSize()
+        Dim images As String = Path.Combine(ProgramHost.HostFolders(), "OrganInstallationPackages", "001154", "background_images")
+        Directory.CreateDirectory(images)
+        Dim imageFile As String = Path.Combine(images, "Mine.jpg")
+        Using picture As New Bitmap(1100, 700)
+            picture.Save(imageFile, Imaging.ImageFormat.Jpeg)
+        End Using
+        ProgramHost.OnUi(Sub() ProgramHost.Main.MenuCustomImg.PerformClick())
+        Dim window = ProgramHost.OnUi(Function() Forms.CustomImg)
+        Assert.True(ProgramHost.OnUi(Function() window.Visible))
+        ProgramHost.AnswerDialogs(Sub() window.ButtonLoadImage.PerformClick(), Sub(dialog) ProgramHost.TypeFileName(dialog, imageFile))
+        ProgramHost.OnUi(Sub() window.ButtonOK.PerformClick())
+        Try
+            Assert.Equal(6, ProgramHost.OnUi(Function() ProgramHost.Main.bkGroundStyle))
+            Assert.True(ProgramHost.OnUi(Function() ProgramHost.Main.backImgObj Is ProgramHost.Main.PictureBoxBkGrnd6))
+            Assert.Equal(New Size(1100, 700), ProgramHost.OnUi(Function() ProgramHost.Main.PictureBoxBkGrnd6.Image.Size))
+            Assert.Equal(1100, ProgramHost.OnUi(Function() ProgramHost.Main.screenW))
+            Assert.Equal(700, ProgramHost.OnUi(Function() ProgramHost.Main.screenH))
+        Finally
+            ProgramHost.OnUi(Sub()
+                                 ProgramHost.Main.CheckBoxLockScreenSize.Checked = False
+                                 ProgramHost.Click(ProgramHost.Main.PictureBoxBkGrnd1)
+                             End Sub)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HarmonicAndWindValuesReachTheActiveRankAndTheDivision()
+        ProgramHost.OnUi(Sub()
+                             ProgramHost.Main.MenuOpenDefaultTemplate.PerformClick()
+                             ProgramHost.Click(ProgramHost.Main.cb02)
+                             ProgramHost.Main.Menu_HarmonicShaping.PerformClick()
+                         End Sub)
+        Dim harmonic = ProgramHost.OnUi(Function() Forms.FormHarmonic)
+        Assert.True(ProgramHost.OnUi(Function() harmonic.Visible))
+        Assert.Equal(ProgramHost.OnUi(Function() structures.Rank(1).rankName), ProgramHost.OnUi(Function() harmonic.LabelHarmoActRank.Text))
+        ProgramHost.OnUi(Sub()
+                             harmonic.UpDownHarmo36dB.Value = 6
+                             harmonic.UpDownHarmo96Wind.Value = -3
+                             harmonic.ButtonHarmoValidate.PerformClick()
+                             harmonic.CloseThisWindowToolStripMenuItem.PerformClick()
+                         End Sub)
+        Assert.Equal(6, structures.Rank(1).harmo36dB)
+        Assert.Equal(-3, structures.Rank(1).harmo96Wind)
+
+        ProgramHost.OnUi(Sub() ProgramHost.Main.Menu_WindModel.PerformClick())
+        Dim wind = ProgramHost.OnUi(Function() Forms.FormDivision)
+        Assert.True(ProgramHost.OnUi(Function() wind.Visible))
+        ProgramHost.OnUi(Sub()
+                             wind.RadioButtonSwell.Checked = True
+                             wind.TextBoxCubed.Text = "3.5"
+                             wind.TextBoxFlowRate.Text = "30"
+                             wind.Menu_CloseThisWindow.PerformClick()
+                         End Sub)
+        Assert.Equal("3.5", structures.manual(Manuals.iii_Swell).volMetresCubed)
+        Assert.Equal("5", structures.manual(Manuals.iii_Swell).flowRateDiv)
+    End Sub
+
+    <Fact>
+    Public Sub ACodfChosenInTheFileDialogShowsInFormOdfAndItsSavedEditReopens()
+        Dim folder As String = Path.Combine(ProgramHost.HostFolders(), "CustomOrganDefinitions")
+        Dim codf As String = Path.Combine(folder, "Mine-(123456).CustomOrgan_Hauptwerk_xml")
+        File.WriteAllText(codf, "<?xml version=""1.0"" encoding=""UTF-8""?>" & vbLf & "<Hauptwerk FileFormat=""CustomOrgan"" FileFormatVersion=""4.0"">" & vbLf &
+                          "<ObjectList ObjectType=""stop"">" & vbLf & "<stop>" & vbLf & "<Name>Bourdon</Name>" & vbLf & "</stop>" & vbLf & "</ObjectList>" & vbLf & "</Hauptwerk>")
+        ProgramHost.AnswerDialogs(Sub() ProgramHost.Main.Menu_Open_a_Codf.PerformClick(), Sub(dialog) ProgramHost.TypeFileName(dialog, codf))
+        Dim window = ProgramHost.OnUi(Function() Forms.FormODF)
+        Assert.True(ProgramHost.OnUi(Function() window.Visible))
+        Assert.Contains("<Name>Bourdon</Name>", ProgramHost.OnUi(Function() window.RTB.Text))
+        ProgramHost.OnUi(Sub()
+                             window.RadioFindStop.Checked = True
+                             window.ButtonFind.PerformClick()
+                         End Sub)
+        Assert.Equal(ProgramHost.OnUi(Function() window.RTB.Text.IndexOf("<stop>")), ProgramHost.OnUi(Function() window.RTB.SelectionStart))
+
+        ProgramHost.OnUi(Sub() window.RTB.Text = window.RTB.Text.Replace("Bourdon", "Gedackt"))
+        ProgramHost.AnswerDialogs(Sub() window.Button_Save_ODF.PerformClick(),
+                                  Sub(dialog)
+                                      If ProgramHost.AllControls(dialog).OfType(Of TreeView)().Any() Then ProgramHost.ChooseFolder(dialog, folder) Else ProgramHost.PressOk(dialog)
+                                  End Sub)
+        Dim saved As String = ProgramHost.OnUi(Function() Path.Combine(ProgramHost.Main.ODF_Path, ProgramHost.Main.ODF_Name))
+        ProgramHost.OnUi(Sub() window.RTB.Text = "")
+        ProgramHost.AnswerDialogs(Sub() ProgramHost.Main.Menu_Open_a_Codf.PerformClick(), Sub(dialog) ProgramHost.TypeFileName(dialog, saved))
+        Assert.Contains("<Name>Gedackt</Name>", ProgramHost.OnUi(Function() Forms.FormODF.RTB.Text))
+        Assert.True(ProgramHost.OnUi(Function() Forms.FormODF.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub ALoginAndAWrongCodeWrittenByFormRegisterLeaveTheNextStartUnregistered()
+        ProgramHost.OnUi(Sub() ProgramHost.Main.RegisterToolStripMenuItem.PerformClick())
+        Dim register = ProgramHost.OnUi(Function() Forms.FormRegister)
+        Assert.True(ProgramHost.OnUi(Function() register.Visible))
+        Dim licence As String = Path.Combine(ProgramHost.StartupPath, "data", "licenceKey.txt")
+        Try
+            ProgramHost.OnUi(Sub()
+                                 register.TBoxLogin.Text = "tester7"
+                                 register.TBoxPW.Text = "12345678901"
+                             End Sub)
+            Assert.Equal("VALIDATE", ProgramHost.OnUi(Function() register.ButtonRegister.Text))
+            ProgramHost.AnswerDialogs(Sub() register.ButtonRegister.PerformClick(), AddressOf ProgramHost.PressOk)
+            Assert.Equal({"TESTER7", "12345678901"}, File.ReadAllLines(licence))
+
+            Dim title As String = ProgramHost.OnUi(Function()
+                                                       Dim nextStart As New FormMain()
+                                                       nextStart.Show()
+                                                       Application.DoEvents()
+                                                       Dim text As String = nextStart.Text
+                                                       nextStart.Close()
+                                                       Return text
+                                                   End Function)
+            Assert.Contains("UNREGISTERED VERSION", title)
+        Finally
+            File.Delete(licence)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub WhereAreYourPathsReopensFormPathsWhichRefusesAFolderOfAnotherName()
+        Dim root As String = ProgramHost.HostFolders()
+        ProgramHost.OnUi(Sub() ProgramHost.Main.WhereAreYourPathsToolStripMenuItem.PerformClick())
+        Dim paths = ProgramHost.OnUi(Function() Forms.FormPaths)
+        Assert.True(ProgramHost.OnUi(Function() paths.Visible))
+        Dim chooseIn = Sub(button As Button, folder As String)
+                           ProgramHost.OnUi(Sub() paths.FolderBrowser1.SelectedPath = folder)
+                           ProgramHost.AnswerDialogs(Sub() button.PerformClick(), Sub(d) ProgramHost.Press(d, "OK"))
+                       End Sub
+        chooseIn(paths.ButtonSearch_Custom, root)
+        Assert.Equal(Color.Red, ProgramHost.OnUi(Function() paths.Label_custom.BackColor))
+        Assert.Equal(Path.Combine(root, "CustomOrganDefinitions"), ProgramHost.OnUi(Function() ProgramHost.Main.prefCustomOrganFolder))
+
+        chooseIn(paths.ButtonSearch_Package, Path.Combine(root, "OrganInstallationPackages"))
+        chooseIn(paths.ButtonSearch_Custom, Path.Combine(root, "CustomOrganDefinitions"))
+        Assert.True(ProgramHost.OnUi(Function() paths.Button_closeForm2.Enabled))
+        ProgramHost.OnUi(Sub() paths.Button_closeForm2.PerformClick())
+        Assert.False(ProgramHost.OnUi(Function() paths.Visible))
+    End Sub
+
+End Class
