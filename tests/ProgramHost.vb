@@ -42,7 +42,11 @@ Public NotInheritable Class ProgramHost
         ' Load and Shown have run when these two calls come back.
         uiForm.Invoke(New Action(Sub() Application.DoEvents()))
         uiForm.Invoke(New Action(Sub() Application.DoEvents()))
-        FormPathsShownAtStart = OnUi(Function() Global.Ralvolia.My.MyProject.Forms.FormPaths.Visible)
+        deadline = Now.AddSeconds(10)
+        Do Until FormPathsShownAtStart OrElse Now > deadline
+            FormPathsShownAtStart = OnUi(Function() Global.Ralvolia.My.MyProject.Forms.FormPaths.Visible)
+            Thread.Sleep(100)
+        Loop
     End Sub
 
     ''' <summary>After the last test: the program ends as when its last window closes.</summary>
