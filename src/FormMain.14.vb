@@ -199,19 +199,6 @@ Partial Public Class FormMain
 
 #Region "Writers of other open issues"
 
-    ' CODF writers: empty until the CODF issue lands.
-    Private Sub write_general()
-    End Sub
-
-    Private Sub write_custom_display_page()
-    End Sub
-
-    Private Sub write_division(ByVal index As Integer, ByVal NAME As String, ByVal shortName As String, ByVal kbdStyle As Integer, ByVal y As Integer)
-    End Sub
-
-    Private Sub write_rank(ByVal rankID As Integer, ByVal rankName As String, ByVal rankNumber As Integer, ByVal idxman As Integer, ByVal rank As Integer)
-    End Sub
-
     ' COD writer: empty until the COD settings issue lands.
     Private Sub write_Objects_Locations()
     End Sub

@@ -121,8 +121,9 @@ Partial Public Class FormMain
 
         ' lenODF is taken once, before the loop. The file is saved again and measured until its
         ' size in bytes reaches that character count. A 1000-character text stops the loop once
-        ' the file holds at least 1000 bytes.
-        Dim lenODF = Len(FormODF.RTB.Text)
+        ' the file holds at least 1000 bytes. Carriage returns are not counted: on Mono, SaveFile
+        ' writes each line break as LF alone, so a count with them is never reached.
+        Dim lenODF = Len(FormODF.RTB.Text.Replace(vbCr, ""))
         Dim infos As System.IO.FileInfo
         Dim lenFile = 0
         Do Until lenFile >= lenODF
