@@ -25,8 +25,12 @@ Partial Public Class FormMain
                 .labelForcedX = 0 : .labelForcedY = 0
                 .swellBoxForcedX = 0 : .swellBoxForcedY = 0
                 .windEnabled = "Y"
+                .volMetresCubed = "2"
+                .areaMetresSquared = "1.8"
+                .dampingCoeff = "10"
+                .pressureDrop = "5"
+                .flowRateDiv = "5"
             End With
-            FormDivision.Set_defaultValues(j)
             swBoxID(j) = j + 1
             tremulant(j).forcedX = 0 : tremulant(j).forcedY = 0
             tremulant(j).controlStyleID = 2

@@ -34,4 +34,66 @@ Public Class CodSettingsTests
         Assert.Equal("StAnneMoseley.Pat", ProgramHost.OnUi(Function() ProgramHost.Main.patternName))
     End Sub
 
+    Private Shared Sub Raise(ByVal target As Control, ByVal handlerName As String)
+        target.GetType().GetMethod(handlerName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {GetType(EventArgs)}, Nothing).Invoke(target, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub SavedOrganSettingsComeBackAfterResetAll()
+        ProgramHost.OnUi(Sub()
+                             Dim main = ProgramHost.Main
+                             main.MenuOpenDefaultTemplate.PerformClick()
+                             main.MenuResetAll.PerformClick()
+                             main.CheckBox_Add_Swell.Checked = True
+                             main.TextBoxKeySwell.Text = "56"
+                             Raise(main.TextBoxKeySwell, "OnLostFocus")
+                             main.RadioButtonGreat.Checked = True
+                             ProgramHost.Click(main.cb01)
+                             main.TrackBarVolume36.Value = -10
+                             Raise(main.TrackBarVolume36, "OnScroll")
+                             main.TextBoxPitch36.Text = "12"
+                             main.RadioButtonTranspo5.Checked = True
+                             main.CheckBoxIsEnclosed.Checked = True
+                             main.RadioButtonTremFlute8.Checked = True
+                             main.RadioButtonSwell.Checked = True
+                             ProgramHost.Click(main.cb03)
+                             main.TextBoxPitch96.Text = "-20"
+                             main.CheckBoxCoupler16.Checked = True
+                             main.RectangleWoodMenuItem.PerformClick()
+                             main.Button_create_ODF.PerformClick()
+                         End Sub)
+        Dim knobX As Integer = structures.stopKnob(1).x
+        Dim firstCodf As String = ProgramHost.OnUi(Function() Global.Ralvolia.My.MyProject.Forms.FormODF.RTB.Text)
+        Dim organId As String = ProgramHost.OnUi(Function() ProgramHost.Main.TextBoxUniqueID.Text)
+        Dim cod As String = SaveCod("RoundTrip")
+        ProgramHost.OnUi(Sub() ProgramHost.Main.MenuResetAll.PerformClick())
+        Assert.False(structures.stopRank(Manuals.ii_Great, 0).boxChecked)
+
+        ProgramHost.AnswerDialogs(Sub() ProgramHost.Main.Menu_Load_Custom_Organ_Setting.PerformClick(), Sub(dialog) ProgramHost.TypeFileName(dialog, cod))
+        Assert.True(structures.manual(Manuals.iii_Swell).is_Actived)
+        Assert.Equal(56, structures.manual(Manuals.iii_Swell).numberOfKeys)
+        With structures.stopRank(Manuals.ii_Great, 0)
+            Assert.True(.boxChecked)
+            Assert.Equal(-10, .volume36)
+            Assert.Equal(12, .pitch36)
+            Assert.Equal(700, .transpo)
+            Assert.Equal(2, .enclosure)
+            Assert.Equal(2, .tremulantID)
+            Assert.Equal(1, .tremulantModel)
+        End With
+        Assert.True(structures.stopRank(Manuals.iii_Swell, 2).boxChecked)
+        Assert.Equal(-20, structures.stopRank(Manuals.iii_Swell, 2).pitch96)
+        Assert.True(ProgramHost.OnUi(Function() ProgramHost.Main.CheckBoxCoupler16.Checked))
+        Assert.Equal(5, structures.knobSelectedStyle)
+        Assert.Equal(knobX, structures.stopKnob(1).x)
+
+        ' The same organ ID typed again, a new CODF is the first one.
+        ProgramHost.OnUi(Sub()
+                             ProgramHost.Main.TextBoxUniqueID.Text = organId
+                             Raise(ProgramHost.Main.TextBoxUniqueID, "OnLeave")
+                             ProgramHost.Main.Button_create_ODF.PerformClick()
+                         End Sub)
+        Assert.Equal(firstCodf, ProgramHost.OnUi(Function() Global.Ralvolia.My.MyProject.Forms.FormODF.RTB.Text))
+    End Sub
+
 End Class

@@ -173,16 +173,17 @@ Public NotInheritable Class ProgramHost
         Start()
         hostRoot = NewHostFolders()
         Dim paths = OnUi(Function() Global.Ralvolia.My.MyProject.Forms.FormPaths)
-        Dim chooseIn = Sub(button As Button, folder As String)
-                           OnUi(Sub() paths.FolderBrowser1.SelectedPath = Path.Combine(hostRoot, folder))
-                           AnswerDialogs(Sub() button.PerformClick(), Sub(d) Press(d, "OK"))
-                       End Sub
         OnUi(Sub() paths.Show())
-        chooseIn(paths.ButtonSearch_Package, "OrganInstallationPackages")
-        chooseIn(paths.ButtonSearch_Custom, "CustomOrganDefinitions")
+        ChooseInFormPaths(paths.ButtonSearch_Package, Path.Combine(hostRoot, "OrganInstallationPackages"))
+        ChooseInFormPaths(paths.ButtonSearch_Custom, Path.Combine(hostRoot, "CustomOrganDefinitions"))
         OnUi(Sub() paths.Button_closeForm2.PerformClick())
         Return hostRoot
     End Function
+
+    ''' <summary>In FormPaths: clicks a search button and chooses the folder in its dialog.</summary>
+    Public Shared Sub ChooseInFormPaths(ByVal button As Button, ByVal folder As String)
+        AnswerDialogs(Sub() button.PerformClick(), Sub(d) ChooseFolder(d, folder))
+    End Sub
 
     ''' <summary>
     ''' A new host folder tree: OrganInstallationPackages and CustomOrganDefinitions under a fresh
