@@ -4,7 +4,8 @@ Partial Public Class FormMain
 #Region "New organ"
 
     ''' <summary>
-    ''' The start state of a new organ: manuals, stops, default drawstop style and background.
+    ''' The start state of a new organ: manuals, stops, default drawstop, label, divisional and
+    ''' general piston styles and background.
     ''' </summary>
     Public Sub init_All_New()
         Dim names() As String = {"Pedal", "Great", "Swell", "Positive", "Choir"}
@@ -70,6 +71,9 @@ Partial Public Class FormMain
 
         WhiteSmall(Nothing, Nothing)
         PictureBoxBkGrnd1_Click(Nothing, Nothing)
+        PictureBoxLabel01_Click(Nothing, Nothing)
+        RadioButtonDivRect.Checked = True
+        RadioButtonGenButtonID24.Checked = True
     End Sub
 
     ''' <summary>
