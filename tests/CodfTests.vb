@@ -50,9 +50,6 @@ Public Class CodfTests
                 SetBox(division.CheckBoxKeyAction, True)
                 SetBox(division.CheckBoxStopAction, True)
                 SetBox(division.CheckBoxBlowerNoise, True)
-                ProgramHost.Click(m.PictureBoxLabel01)
-                m.RadioButtonDivRect.Checked = True
-                m.RadioButtonGenButtonID24.Checked = True
                 m.NumericScreenw.Value = 1280
                 m.NumericScreenH.Value = 800
                 SetBox(m.CheckBoxLockScreenSize, True)

@@ -12,7 +12,6 @@ Public Class ToolWindowTests
 
     <Fact>
     Public Sub PreviewShowsTheCreatedOrganAndAMovedDrawstopLandsInTheNextCodf()
-        Assert.SkipWhen(Global.Ralvolia.My.Resources.Resources.definition_des_Tabs Is Nothing, "CREATE_ODF_ needs the CODF fragments of My.Resources (issue 4)")
         ProgramHost.OnUi(Sub()
                              ProgramHost.Main.MenuOpenDefaultTemplate.PerformClick()
                              ProgramHost.Click(ProgramHost.Main.cb01)
