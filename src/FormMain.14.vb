@@ -69,11 +69,44 @@ Partial Public Class FormMain
         RadioButtonGreat.Checked = True
         activeRank = 0
 
+        init_enclosure_and_tremulant_models()
         WhiteSmall(Nothing, Nothing)
         PictureBoxBkGrnd1_Click(Nothing, Nothing)
         PictureBoxLabel01_Click(Nothing, Nothing)
         RadioButtonDivRect.Checked = True
         RadioButtonGenButtonID24.Checked = True
+    End Sub
+
+    ''' <summary>
+    ''' The swell box models 1 to 3 (NumericSwellBox), from light to strong enclosure filtering,
+    ''' and the tremulant waveform folders of tremulant models 1 to 5 (RadioButtonTrem...), as the
+    ''' ranks of the CODF refer to them.
+    ''' </summary>
+    Private Sub init_enclosure_and_tremulant_models()
+        Dim attenuation() As Integer = {0, 8, 14, 20}
+        Dim maxFreq() As Integer = {0, 5000, 3000, 1500}
+        Dim minFreq() As Integer = {0, 1500, 800, 400}
+        For model As Integer = 1 To 3
+            With swellBox(model)
+                .EnclosureCode = model
+                .closed36_OverallAttnDb = attenuation(model)
+                .closed36_MaxFreqHz = maxFreq(model)
+                .closed36_MinFreqHz = minFreq(model)
+                .Closed36_ExtraAttnAtMinDb = model * 3
+                .open36_MaxFreqHz = 20000
+                .open36_MinFreqHz = 10000
+                .Closed96_OverallAttnDb = attenuation(model) + 2
+                .closed96_MaxFreqHz = maxFreq(model) * 2
+                .closed96_MinFreqHz = minFreq(model) * 2
+                .closed96_ExtraAttnAtMinDb = model * 3
+                .open96_MaxFreqHz = 20000
+                .open96_MinFreqHz = 15000
+            End With
+        Next
+        Dim waveforms() As String = {"", "Flute8", "Gambe8", "Trumpet8", "Salicet4", "Piccolo2"}
+        For model As Integer = 1 To 5
+            tremulantWaveformFileFolder(model) = "TremulantWaveforms/" & waveforms(model)
+        Next
     End Sub
 
     ''' <summary>

@@ -7,9 +7,10 @@ Imports Ralvolia
 Public Class SettingsTests
 
     <Fact>
-    Public Sub DivisionalsSwellBoxTruncationAndTremulantOfTheActiveStopReachTheFiles()
+    Public Sub DivisionalsSwellBoxTruncationAndTremulantOfTheActiveStopReachTheCodf()
         ProgramHost.OnUi(Sub()
                              Dim m = ProgramHost.Main
+                             m.MenuOpenDefaultTemplate.PerformClick()
                              m.MenuResetAll.PerformClick()
                              m.CheckBox_Add_Swell.Checked = True
                              m.RadioButtonSwell.Checked = True
@@ -21,15 +22,17 @@ Public Class SettingsTests
                              m.RadioButtonTremTrumpet8.Checked = True
                          End Sub)
         Assert.Equal("3", ProgramHost.OnUi(Function() ProgramHost.Main.LabelTremulant.Text))
-        Assert.Equal(2S, structures.stopRank(2, 2).truncationMode)
 
-        Dim cod As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".COD")
-        ProgramHost.AnswerDialogs(Sub() ProgramHost.Main.Menu_Save_Custom_Organ_Settings.PerformClick(), Sub(d) ProgramHost.TypeFileName(d, cod))
-        Dim stop202 As String = File.ReadAllText(cod).Split({"[STOP_202]"}, StringSplitOptions.None)(1)
-        Assert.Contains("Swell_Divisionals=5", File.ReadAllText(cod))
-        Assert.Contains("swellBoxModel=3", stop202)
-        Assert.Contains("tremulant=3" & vbLf & "tremulantAmp=0" & vbLf & "tremulantModel=3", stop202)
-        File.Delete(cod)
+        ProgramHost.OnUi(Sub() ProgramHost.Main.Button_create_ODF.PerformClick())
+        Dim codf = Xml.Linq.XDocument.Parse(ProgramHost.OnUi(Function() Global.Ralvolia.My.MyProject.Forms.FormODF.RTB.Text))
+        Dim swell = codf.Descendants("division").First(Function(d) CStr(d.Element("DivisionCode")) = "2")
+        Assert.Equal("5", CStr(swell.Element("CustomDisplay1_Divisionals_NumberDisplayed")))
+        Dim flute = codf.Descendants("rank").First(Function(r) CStr(r.Element("Name")) = "3 Flute 4")
+        Assert.Equal("20", CStr(flute.Element("Encl_FiltParamWhenClsdForPipeMIDINoteNum036_OverallAttnDb")))
+        Assert.Equal("2", CStr(flute.Element("ReverbTailTruncation_ModeCode")))
+        Assert.Equal("3", CStr(flute.Element("Trem_TremulantCode")))
+        Assert.Equal("TremulantWaveforms/Trumpet8", CStr(flute.Element("Trem_WaveformSampleFileFolder")))
+        Assert.Single(codf.Descendants("tremulant"), Function(t) CStr(t.Element("TremulantCode")) = "3")
 
         ' "None" takes the stop off its manual's tremulant.
         ProgramHost.OnUi(Sub() ProgramHost.Main.RadioButtonNoTremulant.Checked = True)
