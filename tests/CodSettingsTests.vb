@@ -20,6 +20,7 @@ Public Class CodSettingsTests
                          End Sub)
         Dim cod As String = SaveCod("OtherPattern")
         Assert.Contains("RequiredPattern=Fenverex.Pat", File.ReadAllText(cod))
+        Assert.True(ProgramHost.OnUi(Function() ProgramHost.Main.registerFormDisplayed))
 
         ProgramHost.OnUi(Sub()
                              ProgramHost.Main.MenuOpenStAnneMoseleyTemplate.PerformClick()

@@ -108,7 +108,7 @@ Public Class ToolWindowTests
     End Sub
 
     <Fact>
-    Public Sub HarmonicAndWindValuesReachTheActiveRankAndTheDivision()
+    Public Sub HarmonicAndWindValuesReachTheCodfRankAndDivision()
         ProgramHost.OnUi(Sub()
                              ProgramHost.Main.MenuOpenDefaultTemplate.PerformClick()
                              ProgramHost.Click(ProgramHost.Main.cb02)
@@ -123,8 +123,6 @@ Public Class ToolWindowTests
                              harmonic.ButtonHarmoValidate.PerformClick()
                              harmonic.CloseThisWindowToolStripMenuItem.PerformClick()
                          End Sub)
-        Assert.Equal(6, structures.Rank(1).harmo36dB)
-        Assert.Equal(-3, structures.Rank(1).harmo96Wind)
 
         ProgramHost.OnUi(Sub() ProgramHost.Main.Menu_WindModel.PerformClick())
         Dim wind = ProgramHost.OnUi(Function() Forms.FormDivision)
@@ -135,8 +133,18 @@ Public Class ToolWindowTests
                              wind.TextBoxFlowRate.Text = "30"
                              wind.Menu_CloseThisWindow.PerformClick()
                          End Sub)
-        Assert.Equal("3.5", structures.manual(Manuals.iii_Swell).volMetresCubed)
         Assert.Equal("5", structures.manual(Manuals.iii_Swell).flowRateDiv)
+
+        ProgramHost.OnUi(Sub()
+                             ProgramHost.Main.CheckBox_Add_Swell.Checked = True
+                             ProgramHost.Main.Button_create_ODF.PerformClick()
+                         End Sub)
+        Dim created = Xml.Linq.XDocument.Parse(ProgramHost.OnUi(Function() Forms.FormODF.RTB.Text))
+        Dim montre = created.Descendants("rank").First(Function(r) CStr(r.Element("Name")) = "2 Montre 8")
+        Assert.Equal("6", CStr(montre.Element("HarmonicShaping_PipeMIDINoteNum036_3rdAndUpperHarmLvlAdjDb")))
+        Assert.Equal("-3", CStr(montre.Element("HarmonicShaping_PipeMIDINoteNum096_WindModelModDepthAdjDb")))
+        Dim swell = created.Descendants("division").First(Function(d) CStr(d.Element("DivisionCode")) = "2")
+        Assert.Equal("3.5", CStr(swell.Element("WindModel_TotalResrvrAndWndchstVolMetresCubed")))
     End Sub
 
     <Fact>
