@@ -462,6 +462,7 @@ Partial Public Class FormMain
         Me.MenuSampleRate22.Text = "22 050 Hz"
         Me.MenuSampleRate44.Name = "MenuSampleRate44"
         Me.MenuSampleRate44.Text = "44 100 Hz"
+        Me.MenuSampleRate44.Checked = True
         Me.MenuSampleRate48.Name = "MenuSampleRate48"
         Me.MenuSampleRate48.Text = "48 000 Hz"
         Me.MenuSampleRate96.Name = "MenuSampleRate96"
@@ -474,6 +475,7 @@ Partial Public Class FormMain
         Me.MenuTrebleAndBassPitch.Text = "Treble and bass pitch"
         Me.MenuYGap10.Name = "MenuYGap10"
         Me.MenuYGap10.Text = "10 pixels"
+        Me.MenuYGap10.Checked = True
         Me.MenuYGap20.Name = "MenuYGap20"
         Me.MenuYGap20.Text = "20 pixels"
         Me.MenuYGap30.Name = "MenuYGap30"
@@ -496,6 +498,7 @@ Partial Public Class FormMain
         Me.Menu_Font_Trebuchet.Text = "Trebuchet MS"
         Me.Menu_Font_Verdana.Name = "Menu_Font_Verdana"
         Me.Menu_Font_Verdana.Text = "Verdana"
+        Me.Menu_Font_Verdana.Checked = True
         Me.Menu_HarmonicShaping.Name = "Menu_HarmonicShaping"
         Me.Menu_HarmonicShaping.Text = "Harmonic shaping"
         Me.Menu_Load_Custom_Organ_Setting.Name = "Menu_Load_Custom_Organ_Setting"
