@@ -615,7 +615,12 @@ Partial Public Class FormMain
         'Panel15
         '
         Me.Panel15.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Panel15.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label21, Me.Label30, Me.Label31, Me.NumericGenerals, Me.PictureBoxDivRect, Me.PictureBoxDivRound, Me.PictureBoxRound, Me.PictureBoxToePiston, Me.RadioButtonDivRect, Me.RadioButtonDivRoundID28, Me.RadioButtonGenButtonID24, Me.RadioButtonGenToePISTON, Me.TextBoxGenX, Me.TextBoxGenY})
+        Me.Panel15.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label21, Me.Label30, Me.Label31, Me.NumericGenerals, Me.Panel4, Me.PictureBoxRound, Me.PictureBoxToePiston, Me.RadioButtonGenButtonID24, Me.RadioButtonGenToePISTON, Me.TextBoxGenX, Me.TextBoxGenY})
+        '
+        'Panel4
+        '
+        Me.Panel4.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.Panel4.Controls.AddRange(New System.Windows.Forms.Control() {Me.PictureBoxDivRect, Me.PictureBoxDivRound, Me.RadioButtonDivRect, Me.RadioButtonDivRoundID28})
         '
         'Panel16
         '
@@ -666,7 +671,7 @@ Partial Public Class FormMain
         'Panel3
         '
         Me.Panel3.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.Panel3.Controls.AddRange(New System.Windows.Forms.Control() {Me.Panel4, Me.Panel5, Me.Panel6, Me.Panel7, Me.ProgressBar})
+        Me.Panel3.Controls.AddRange(New System.Windows.Forms.Control() {Me.Panel5, Me.Panel6, Me.Panel7, Me.ProgressBar})
         Me.ButtonDebug.Location = New System.Drawing.Point(326, 34)
         Me.ButtonDebug.Name = "ButtonDebug"
         Me.ButtonDebug.Size = New System.Drawing.Size(60, 26)
@@ -1503,9 +1508,9 @@ Partial Public Class FormMain
         Me.Panel3.Location = New System.Drawing.Point(5, 830)
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(1270, 30)
-        Me.Panel4.Location = New System.Drawing.Point(608, 4)
+        Me.Panel4.Location = New System.Drawing.Point(4, 68)
         Me.Panel4.Name = "Panel4"
-        Me.Panel4.Size = New System.Drawing.Size(4, 4)
+        Me.Panel4.Size = New System.Drawing.Size(320, 30)
         Me.Panel5.Location = New System.Drawing.Point(608, 4)
         Me.Panel5.Name = "Panel5"
         Me.Panel5.Size = New System.Drawing.Size(4, 4)
@@ -1536,9 +1541,9 @@ Partial Public Class FormMain
         Me.PanelSamples.Location = New System.Drawing.Point(875, 505)
         Me.PanelSamples.Name = "PanelSamples"
         Me.PanelSamples.Size = New System.Drawing.Size(400, 250)
-        Me.PanelTranspo.Location = New System.Drawing.Point(0, 0)
+        Me.PanelTranspo.Location = New System.Drawing.Point(4, 334)
         Me.PanelTranspo.Name = "PanelTranspo"
-        Me.PanelTranspo.Size = New System.Drawing.Size(380, 30)
+        Me.PanelTranspo.Size = New System.Drawing.Size(380, 28)
         Me.PictureBoxBkGrnd1.Location = New System.Drawing.Point(4, 4)
         Me.PictureBoxBkGrnd1.Name = "PictureBoxBkGrnd1"
         Me.PictureBoxBkGrnd1.Size = New System.Drawing.Size(50, 45)
@@ -1569,12 +1574,12 @@ Partial Public Class FormMain
         Me.PictureBoxBkGrnd6.Size = New System.Drawing.Size(50, 45)
         Me.PictureBoxBkGrnd6.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         Me.PictureBoxBkGrnd6.Image = Global.Ralvolia.My.Resources.Resources.Orgue_Invalides
-        Me.PictureBoxDivRect.Location = New System.Drawing.Point(4, 68)
+        Me.PictureBoxDivRect.Location = New System.Drawing.Point(4, 4)
         Me.PictureBoxDivRect.Name = "PictureBoxDivRect"
         Me.PictureBoxDivRect.Size = New System.Drawing.Size(30, 30)
         Me.PictureBoxDivRect.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
         Me.PictureBoxDivRect.Image = Global.Ralvolia.My.Resources.Resources.ButtonDivisionOn
-        Me.PictureBoxDivRound.Location = New System.Drawing.Point(162, 68)
+        Me.PictureBoxDivRound.Location = New System.Drawing.Point(162, 4)
         Me.PictureBoxDivRound.Name = "PictureBoxDivRound"
         Me.PictureBoxDivRound.Size = New System.Drawing.Size(30, 30)
         Me.PictureBoxDivRound.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
@@ -1624,11 +1629,11 @@ Partial Public Class FormMain
         Me.RadioButtonChoir.Name = "RadioButtonChoir"
         Me.RadioButtonChoir.Size = New System.Drawing.Size(62, 22)
         Me.RadioButtonChoir.Text = "Choir"
-        Me.RadioButtonDivRect.Location = New System.Drawing.Point(38, 68)
+        Me.RadioButtonDivRect.Location = New System.Drawing.Point(38, 4)
         Me.RadioButtonDivRect.Name = "RadioButtonDivRect"
         Me.RadioButtonDivRect.Size = New System.Drawing.Size(120, 22)
         Me.RadioButtonDivRect.Text = "Rect. divisionals"
-        Me.RadioButtonDivRoundID28.Location = New System.Drawing.Point(196, 68)
+        Me.RadioButtonDivRoundID28.Location = New System.Drawing.Point(196, 4)
         Me.RadioButtonDivRoundID28.Name = "RadioButtonDivRoundID28"
         Me.RadioButtonDivRoundID28.Size = New System.Drawing.Size(70, 22)
         Me.RadioButtonDivRoundID28.Text = "Round"
