@@ -35,10 +35,6 @@ Public Class CodSettingsTests
         Assert.Equal("StAnneMoseley.Pat", ProgramHost.OnUi(Function() ProgramHost.Main.patternName))
     End Sub
 
-    Private Shared Sub Raise(ByVal target As Control, ByVal handlerName As String)
-        target.GetType().GetMethod(handlerName, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {GetType(EventArgs)}, Nothing).Invoke(target, {EventArgs.Empty})
-    End Sub
-
     <Fact>
     Public Sub SavedOrganSettingsComeBackAfterResetAll()
         ProgramHost.OnUi(Sub()
@@ -47,11 +43,11 @@ Public Class CodSettingsTests
                              main.MenuResetAll.PerformClick()
                              main.CheckBox_Add_Swell.Checked = True
                              main.TextBoxKeySwell.Text = "56"
-                             Raise(main.TextBoxKeySwell, "OnLostFocus")
+                             ProgramHost.Raise(main.TextBoxKeySwell, "OnLostFocus")
                              main.RadioButtonGreat.Checked = True
                              ProgramHost.Click(main.cb01)
                              main.TrackBarVolume36.Value = -10
-                             Raise(main.TrackBarVolume36, "OnScroll")
+                             ProgramHost.Raise(main.TrackBarVolume36, "OnScroll")
                              main.TextBoxPitch36.Text = "12"
                              main.RadioButtonTranspo5.Checked = True
                              main.CheckBoxIsEnclosed.Checked = True
@@ -91,7 +87,7 @@ Public Class CodSettingsTests
         ' The same organ ID typed again, a new CODF is the first one.
         ProgramHost.OnUi(Sub()
                              ProgramHost.Main.TextBoxUniqueID.Text = organId
-                             Raise(ProgramHost.Main.TextBoxUniqueID, "OnLeave")
+                             ProgramHost.Raise(ProgramHost.Main.TextBoxUniqueID, "OnLeave")
                              ProgramHost.Main.Button_create_ODF.PerformClick()
                          End Sub)
         Assert.Equal(firstCodf, ProgramHost.OnUi(Function() Global.Ralvolia.My.MyProject.Forms.FormODF.RTB.Text))

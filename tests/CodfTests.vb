@@ -15,18 +15,13 @@ Public Class CodfTests
         box.Checked = value
     End Sub
 
-    ''' <summary>Raises the control's Leave, as moving the focus away does.</summary>
-    Private Shared Sub Leave(ByVal target As Control)
-        GetType(Control).GetMethod("OnLeave", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(target, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>Organ name and unique ID typed, one stop ticked on the Great, then Create.</summary>
     Private Shared Sub CreateWithOneGreatStop(ByVal organName As String, ByVal id As String)
         ProgramHost.OnUi(Sub()
                              Dim m = ProgramHost.Main
                              m.TextBoxOrganName.Text = organName
                              m.TextBoxUniqueID.Text = id
-                             Leave(m.TextBoxUniqueID)
+                             ProgramHost.Raise(m.TextBoxUniqueID, "OnLeave")
                              m.RadioButtonGreat.Checked = True
                              ProgramHost.Click(m.cb01)
                              m.Button_create_ODF.PerformClick()
@@ -64,7 +59,7 @@ Public Class CodfTests
                 m.CheckBoxCoupler16.Checked = True
                 m.CheckBoxCoupler17.Checked = True
                 m.TextBoxUniqueID.Text = "812345"
-                Leave(m.TextBoxUniqueID)
+                ProgramHost.Raise(m.TextBoxUniqueID, "OnLeave")
                 m.Button_create_ODF.PerformClick()
                 m.CheckBoxLockScreenSize.Checked = False
                 Return Enumerable.Range(0, 5).Sum(Function(j) Enumerable.Range(0, 90).Count(Function(r) structures.stopRank(j, r).boxChecked))
@@ -169,13 +164,7 @@ Public Class CodfTests
         ProgramHost.OnUi(Sub() ProgramHost.Main.Button_Save_ODF.PerformClick())
         Assert.Empty(Directory.GetFiles(custom, "*876543*"))
 
-        ProgramHost.OnUi(Sub()
-                             Dim second As New FormMain()
-                             second.Show()
-                             Application.DoEvents()
-                             second.Close()
-                         End Sub)
-        Assert.True(structures.allowCustomSamplesetODF)
+        Assert.True(ProgramHost.OnUi(Function() ProgramHost.NewStart(Function(second) structures.allowCustomSamplesetODF)))
     End Sub
 
 End Class

@@ -164,6 +164,27 @@ Public NotInheritable Class ProgramHost
         GetType(Control).GetMethod("OnMouseUp", flags).Invoke(target, {args})
     End Sub
 
+    ''' <summary>Raises one of a control's own events by its On method: "OnLeave", "OnScroll"...</summary>
+    Public Shared Sub Raise(ByVal target As Control, ByVal onEvent As String)
+        Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        target.GetType().GetMethod(onEvent, flags, Nothing, {GetType(EventArgs)}, Nothing).Invoke(target, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' A new start of the main window (its Load and Shown), read by check before it closes again;
+    ''' call on the UI thread.
+    ''' </summary>
+    Public Shared Function NewStart(Of T)(ByVal check As Func(Of Global.Ralvolia.FormMain, T)) As T
+        Dim started As New Global.Ralvolia.FormMain()
+        started.Show()
+        Application.DoEvents()
+        Try
+            Return check(started)
+        Finally
+            started.Close()
+        End Try
+    End Function
+
     ''' <summary>
     ''' The host folders of this run, chosen once in FormPaths as a user does: each search button,
     ''' its folder picked in the folder dialog, then the close button. Returns their root.

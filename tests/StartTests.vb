@@ -17,14 +17,7 @@ Public Class StartTests
         Assert.Equal(Path.Combine(root, "CustomOrganDefinitions"), File.ReadAllText(Path.Combine(ProgramHost.StartupPath, "data", "custom_path.txt")).Trim())
 
         ' A new start reads both folders back and leaves FormPaths closed.
-        Dim again = ProgramHost.OnUi(Function()
-                                         Dim second As New FormMain()
-                                         second.Show()
-                                         Application.DoEvents()
-                                         Dim result = Tuple.Create(Of Boolean, String, String)(Global.Ralvolia.My.MyProject.Forms.FormPaths.Visible, second.prefSampleSetFolder, second.ODF_Path)
-                                         second.Close()
-                                         Return result
-                                     End Function)
+        Dim again = ProgramHost.OnUi(Function() ProgramHost.NewStart(Function(second) Tuple.Create(Global.Ralvolia.My.MyProject.Forms.FormPaths.Visible, second.prefSampleSetFolder, second.ODF_Path)))
         Assert.False(again.Item1)
         Assert.Equal(Path.Combine(root, "OrganInstallationPackages"), again.Item2)
         Assert.Equal(Path.Combine(root, "CustomOrganDefinitions"), again.Item3)

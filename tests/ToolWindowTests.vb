@@ -190,14 +190,7 @@ Public Class ToolWindowTests
             ProgramHost.AnswerDialogs(Sub() register.ButtonRegister.PerformClick(), AddressOf ProgramHost.PressOk)
             Assert.Equal({"TESTER7", "12345678901"}, File.ReadAllLines(licence))
 
-            Dim title As String = ProgramHost.OnUi(Function()
-                                                       Dim nextStart As New FormMain()
-                                                       nextStart.Show()
-                                                       Application.DoEvents()
-                                                       Dim text As String = nextStart.Text
-                                                       nextStart.Close()
-                                                       Return text
-                                                   End Function)
+            Dim title As String = ProgramHost.OnUi(Function() ProgramHost.NewStart(Function(nextStart) nextStart.Text))
             Assert.Contains("UNREGISTERED VERSION", title)
         Finally
             File.Delete(licence)
