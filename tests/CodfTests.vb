@@ -131,8 +131,7 @@ Public Class CodfTests
         Assert.Equal(created, ProgramHost.OnUi(Function() Odf.RTB.Text))
 
         ' Main window's Save; the folder dialog shows only while ODF_Path is not a folder yet.
-        ProgramHost.OnUi(Sub() ProgramHost.Main.FolderBrowserDialog1.SelectedPath = custom)
-        ProgramHost.AnswerDialogs(Sub() ProgramHost.Main.Button_Save_ODF.PerformClick(), AddressOf ProgramHost.PressOk)
+        ProgramHost.AnswerDialogs(Sub() ProgramHost.Main.Button_Save_ODF.PerformClick(), Sub(dialog) ProgramHost.ChooseFolderOrPressOk(dialog, custom))
         Dim saved As String = Path.Combine(custom, "Codf Save-(854321).CustomOrgan_Hauptwerk_xml")
         Assert.Equal("854321", CStr(XDocument.Load(saved).Descendants("UniqueOrganID").Single()))
 

@@ -164,6 +164,11 @@ Public NotInheritable Class ProgramHost
         GetType(Control).GetMethod("OnMouseUp", flags).Invoke(target, {args})
     End Sub
 
+    ''' <summary>Answers a folder dialog with the folder, a message box with OK.</summary>
+    Public Shared Sub ChooseFolderOrPressOk(ByVal dialog As Form, ByVal folder As String)
+        If AllControls(dialog).OfType(Of TreeView)().Any() Then ChooseFolder(dialog, folder) Else PressOk(dialog)
+    End Sub
+
     ''' <summary>Raises one of a control's own events by its On method: "OnLeave", "OnScroll"...</summary>
     Public Shared Sub Raise(ByVal target As Control, ByVal onEvent As String)
         Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic

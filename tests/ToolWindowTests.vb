@@ -165,9 +165,7 @@ Public Class ToolWindowTests
 
         ProgramHost.OnUi(Sub() window.RTB.Text = window.RTB.Text.Replace("Bourdon", "Gedackt"))
         ProgramHost.AnswerDialogs(Sub() window.Button_Save_ODF.PerformClick(),
-                                  Sub(dialog)
-                                      If ProgramHost.AllControls(dialog).OfType(Of TreeView)().Any() Then ProgramHost.ChooseFolder(dialog, folder) Else ProgramHost.PressOk(dialog)
-                                  End Sub)
+                                  Sub(dialog) ProgramHost.ChooseFolderOrPressOk(dialog, folder))
         Dim saved As String = ProgramHost.OnUi(Function() Path.Combine(ProgramHost.Main.ODF_Path, ProgramHost.Main.ODF_Name))
         ProgramHost.OnUi(Sub() window.RTB.Text = "")
         ProgramHost.AnswerDialogs(Sub() ProgramHost.Main.Menu_Open_a_Codf.PerformClick(), Sub(dialog) ProgramHost.TypeFileName(dialog, saved))
