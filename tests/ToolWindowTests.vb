@@ -14,6 +14,7 @@ Public Class ToolWindowTests
     Public Sub PreviewShowsTheCreatedOrganAndAMovedDrawstopLandsInTheNextCodf()
         ProgramHost.OnUi(Sub()
                              ProgramHost.Main.MenuOpenDefaultTemplate.PerformClick()
+                             ProgramHost.Main.MenuResetAll.PerformClick()
                              ProgramHost.Click(ProgramHost.Main.cb01)
                              ProgramHost.Main.Button_create_ODF.PerformClick()
                              ProgramHost.Main.ButtonFastControl.PerformClick()
@@ -175,6 +176,7 @@ Public Class ToolWindowTests
 
     <Fact>
     Public Sub ALoginAndAWrongCodeWrittenByFormRegisterLeaveTheNextStartUnregistered()
+        ProgramHost.HostFolders()
         ProgramHost.OnUi(Sub() ProgramHost.Main.RegisterToolStripMenuItem.PerformClick())
         Dim register = ProgramHost.OnUi(Function() Forms.FormRegister)
         Assert.True(ProgramHost.OnUi(Function() register.Visible))
