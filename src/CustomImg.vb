@@ -51,7 +51,7 @@ Public Class CustomImg
             Exit Sub
         End If
 
-        customImage.path = FormMain.prefSampleSetFolder & "\" & "001154" & "\" & "background_images"
+        customImage.path = FormMain.prefSampleSetFolder & "/" & "001154" & "/" & "background_images"
 
         If My.Computer.FileSystem.DirectoryExists(customImage.path) = False Then
             If french Then
@@ -73,7 +73,7 @@ Public Class CustomImg
         Dim fn As String = String.Empty
         OpenFileDialogForImg.FileName = fn
         ' If a load check failed, this starts in the missing folder.
-        OpenFileDialogForImg.InitialDirectory = customImage.path & "\"
+        OpenFileDialogForImg.InitialDirectory = customImage.path & "/"
         OpenFileDialogForImg.DefaultExt = "jpg"
         OpenFileDialogForImg.Filter =
             "Background image (*.JPG)|*.JPG|All files (*.*)|*.*"""

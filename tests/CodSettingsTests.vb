@@ -2,7 +2,7 @@ Imports Ralvolia
 
 Public Class CodSettingsTests
 
-    Private Shared Function SaveCod(ByVal name As String) As String
+    Public Shared Function SaveCod(ByVal name As String) As String
         Dim cod As String = Path.Combine(ProgramHost.HostFolders(), name & ".COD")
         ProgramHost.AnswerDialogs(Sub()
                                       ProgramHost.Main.menu_Organs.PerformClick()

@@ -89,10 +89,14 @@ Public Class ToolWindowTests
         Using picture As New Bitmap(1100, 700)
             picture.Save(imageFile, Imaging.ImageFormat.Jpeg)
         End Using
-        ProgramHost.OnUi(Sub() ProgramHost.Main.MenuCustomImg.PerformClick())
+        ProgramHost.OnUi(Sub()
+                             ProgramHost.Main.MenuOpenDefaultTemplate.PerformClick()
+                             ProgramHost.Main.MenuCustomImg.PerformClick()
+                         End Sub)
         Dim window = ProgramHost.OnUi(Function() Forms.CustomImg)
         Assert.True(ProgramHost.OnUi(Function() window.Visible))
-        ProgramHost.AnswerDialogs(Sub() window.ButtonLoadImage.PerformClick(), Sub(dialog) ProgramHost.TypeFileName(dialog, imageFile))
+        ' Chosen by its name in the folder the dialog opens, as a user does.
+        ProgramHost.AnswerDialogs(Sub() window.ButtonLoadImage.PerformClick(), Sub(dialog) ProgramHost.TypeFileName(dialog, "Mine.jpg"))
         ProgramHost.OnUi(Sub() window.ButtonOK.PerformClick())
         Try
             Assert.Equal(6, ProgramHost.OnUi(Function() ProgramHost.Main.bkGroundStyle))
@@ -100,6 +104,19 @@ Public Class ToolWindowTests
             Assert.Equal(New Size(1100, 700), ProgramHost.OnUi(Function() ProgramHost.Main.PictureBoxBkGrnd6.Image.Size))
             Assert.Equal(1100, ProgramHost.OnUi(Function() ProgramHost.Main.screenW))
             Assert.Equal(700, ProgramHost.OnUi(Function() ProgramHost.Main.screenH))
+            ProgramHost.OnUi(Sub() ProgramHost.Main.Button_create_ODF.PerformClick())
+            Assert.Contains("<BackgroundImageFilename>background_images/Mine.jpg</BackgroundImageFilename>", ProgramHost.OnUi(Function() Forms.FormODF.RTB.Text))
+
+            ' A .COD saved with it shows it again as background 6 after another background was chosen.
+            Dim cod As String = CodSettingsTests.SaveCod("CustomImage")
+            ProgramHost.OnUi(Sub() ProgramHost.Click(ProgramHost.Main.PictureBoxBkGrnd1))
+            Dim shown = ProgramHost.AnswerDialogs(Sub() ProgramHost.Main.Menu_Load_Custom_Organ_Setting.PerformClick(),
+                                                  Sub(dialog)
+                                                      If dialog.Text = "Open" Then ProgramHost.TypeFileName(dialog, cod) Else ProgramHost.PressOk(dialog)
+                                                  End Sub)
+            Assert.True(shown.Count = 1, String.Join(vbLf, shown))
+            Assert.Equal(6, ProgramHost.OnUi(Function() ProgramHost.Main.bkGroundStyle))
+            Assert.True(ProgramHost.OnUi(Function() ProgramHost.Main.backImgObj Is ProgramHost.Main.PictureBoxBkGrnd6))
         Finally
             ProgramHost.OnUi(Sub()
                                  ProgramHost.Main.CheckBoxLockScreenSize.Checked = False
