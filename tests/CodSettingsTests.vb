@@ -11,6 +11,14 @@ Public Class CodSettingsTests
         Return cod
     End Function
 
+    ''' <summary>Loads a .COD from the Organs menu, pressing OK on any message; returns the messages' texts.</summary>
+    Public Shared Function LoadCod(ByVal cod As String) As List(Of String)
+        Return ProgramHost.AnswerDialogs(Sub() ProgramHost.Main.Menu_Load_Custom_Organ_Setting.PerformClick(),
+                                         Sub(dialog)
+                                             If dialog.Text = "Open" Then ProgramHost.TypeFileName(dialog, cod) Else ProgramHost.PressOk(dialog)
+                                         End Sub)
+    End Function
+
     <Fact>
     Public Sub LoadingACodMadeWithAnotherPatternShowsThePatternAlertAndStartsANewOrgan()
         ProgramHost.OnUi(Sub()
@@ -26,10 +34,7 @@ Public Class CodSettingsTests
                              ProgramHost.Main.MenuOpenStAnneMoseleyTemplate.PerformClick()
                              ProgramHost.Click(ProgramHost.Main.cb02)
                          End Sub)
-        Dim shown = ProgramHost.AnswerDialogs(Sub() ProgramHost.Main.Menu_Load_Custom_Organ_Setting.PerformClick(),
-                                              Sub(dialog)
-                                                  If dialog.Text = "Open" Then ProgramHost.TypeFileName(dialog, cod) Else ProgramHost.PressOk(dialog)
-                                              End Sub)
+        Dim shown = LoadCod(cod)
         Assert.True(shown.Any(Function(text) text.Contains("ALERT") AndAlso text.Contains("FENVEREX.PAT")), String.Join(vbLf, shown))
         Assert.False(structures.stopRank(Manuals.ii_Great, 1).boxChecked)
         Assert.Equal("StAnneMoseley.Pat", ProgramHost.OnUi(Function() ProgramHost.Main.patternName))

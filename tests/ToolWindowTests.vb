@@ -110,10 +110,7 @@ Public Class ToolWindowTests
             ' A .COD saved with it shows it again as background 6 after another background was chosen.
             Dim cod As String = CodSettingsTests.SaveCod("CustomImage")
             ProgramHost.OnUi(Sub() ProgramHost.Click(ProgramHost.Main.PictureBoxBkGrnd1))
-            Dim shown = ProgramHost.AnswerDialogs(Sub() ProgramHost.Main.Menu_Load_Custom_Organ_Setting.PerformClick(),
-                                                  Sub(dialog)
-                                                      If dialog.Text = "Open" Then ProgramHost.TypeFileName(dialog, cod) Else ProgramHost.PressOk(dialog)
-                                                  End Sub)
+            Dim shown = CodSettingsTests.LoadCod(cod)
             Assert.True(shown.Count = 1, String.Join(vbLf, shown))
             Assert.Equal(6, ProgramHost.OnUi(Function() ProgramHost.Main.bkGroundStyle))
             Assert.True(ProgramHost.OnUi(Function() ProgramHost.Main.backImgObj Is ProgramHost.Main.PictureBoxBkGrnd6))
