@@ -76,7 +76,7 @@ Public Class CustomImg
         OpenFileDialogForImg.InitialDirectory = customImage.path & "/"
         OpenFileDialogForImg.DefaultExt = "jpg"
         OpenFileDialogForImg.Filter =
-            "Background image (*.JPG)|*.JPG|All files (*.*)|*.*"""
+            "Background image (*.JPG)|*.JPG|All files (*.*)|*.*"
 
         If OpenFileDialogForImg.ShowDialog() = DialogResult.OK Then
             ' Get the name selected in the dialog.

@@ -2115,10 +2115,10 @@ Partial Public Class FormMain
         Me.NumericPositive.Maximum = 10
         Me.NumericChoir.Minimum = 0
         Me.NumericChoir.Maximum = 10
-        Me.NumericScreenw.Minimum = 1016
-        Me.NumericScreenw.Maximum = 4000
-        Me.NumericScreenH.Minimum = 680
-        Me.NumericScreenH.Maximum = 3000
+        Me.NumericScreenw.Minimum = 1
+        Me.NumericScreenw.Maximum = 65535
+        Me.NumericScreenH.Minimum = 1
+        Me.NumericScreenH.Maximum = 65535
         Me.NumericGenerals.Minimum = 0
         Me.NumericGenerals.Maximum = 10
         Me.TrackBarGrid.Value = 10

@@ -86,7 +86,7 @@ Public Class ToolWindowTests
         Dim images As String = Path.Combine(ProgramHost.HostFolders(), "OrganInstallationPackages", "001154", "background_images")
         Directory.CreateDirectory(images)
         Dim imageFile As String = Path.Combine(images, "Mine.jpg")
-        Using picture As New Bitmap(1100, 700)
+        Using picture As New Bitmap(800, 600)
             picture.Save(imageFile, Imaging.ImageFormat.Jpeg)
         End Using
         ProgramHost.OnUi(Sub()
@@ -101,10 +101,12 @@ Public Class ToolWindowTests
         Try
             Assert.Equal(6, ProgramHost.OnUi(Function() ProgramHost.Main.bkGroundStyle))
             Assert.True(ProgramHost.OnUi(Function() ProgramHost.Main.backImgObj Is ProgramHost.Main.PictureBoxBkGrnd6))
-            Assert.Equal(New Size(1100, 700), ProgramHost.OnUi(Function() ProgramHost.Main.PictureBoxBkGrnd6.Image.Size))
-            Assert.Equal(1100, ProgramHost.OnUi(Function() ProgramHost.Main.screenW))
-            Assert.Equal(700, ProgramHost.OnUi(Function() ProgramHost.Main.screenH))
+            Assert.Equal(New Size(800, 600), ProgramHost.OnUi(Function() ProgramHost.Main.PictureBoxBkGrnd6.Image.Size))
+            Assert.Equal({800D, 600D}, ProgramHost.OnUi(Function() {ProgramHost.Main.NumericScreenw.Value, ProgramHost.Main.NumericScreenH.Value}))
+            Assert.Equal(800, ProgramHost.OnUi(Function() ProgramHost.Main.screenW))
+            Assert.Equal(600, ProgramHost.OnUi(Function() ProgramHost.Main.screenH))
             ProgramHost.OnUi(Sub() ProgramHost.Main.Button_create_ODF.PerformClick())
+            Assert.Contains("<CustomDisplay_ConsoleWidthPixels>800</CustomDisplay_ConsoleWidthPixels>", ProgramHost.OnUi(Function() Forms.FormODF.RTB.Text))
             Assert.Contains("<BackgroundImageFilename>background_images/Mine.jpg</BackgroundImageFilename>", ProgramHost.OnUi(Function() Forms.FormODF.RTB.Text))
 
             ' A .COD saved with it shows it again as background 6 after another background was chosen.
