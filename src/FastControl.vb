@@ -18,8 +18,7 @@ Public Class FastControl
 
 
     ''' <summary>
-    ''' The last PictureBox the mouse rested on. Both selecting and placing act on this object, not
-    ''' on the event sender.
+    ''' The last PictureBox the mouse rested on. The hover handlers show its name and location.
     ''' </summary>
     Private underMouseObj As PictureBox
     Private memX, memY As Integer
@@ -65,8 +64,7 @@ Public Class FastControl
             ' A stop with a zero or negative coordinate is not shown. The group move menus can
             ' push items there, and such items disappear the next time this window opens.
             If c.X > 0 And c.Y > 0 Then
-                ' j is a running count of the stops that are shown, starting at 1. It is not the
-                ' array index i.
+                ' j is a running count of the stops that are shown, starting at 1.
                 j += 1
                 nbOfStops = j
                 Dim picturebox1 As New PictureBox
@@ -83,10 +81,10 @@ Public Class FastControl
                     .Visible = True
                     .AutoSize = True
                     .Location = c
-                    ' A drawstop's Tag is the 1-based count j. Code that writes back to stopKnob
-                    ' subtracts 1 from it. Every other category uses the 0-based array index as
-                    ' its Tag.
-                    .Tag = j
+                    ' A drawstop's Tag is the 1-based stop number i + 1, even when an earlier stop
+                    ' is hidden. Code that writes back to stopKnob subtracts 1 from it. Every other
+                    ' category uses the 0-based array index as its Tag.
+                    .Tag = i + 1
                     ' The style IDs mapped to images here must match the IDs written by the letter
                     ' keys in KeyDown. Otherwise a restyled button shows a different picture when
                     ' the window reopens. Unknown IDs fall back to the default button.
@@ -374,7 +372,7 @@ Public Class FastControl
         ' mouse and shows its category, name and location in the title bar and a tooltip.
         underMouseObj = sender
 
-        ' Only the drawstop text includes the Tag, which is the 1-based count of shown stops.
+        ' Only the drawstop text includes the Tag, which is the 1-based stop number.
         Text = underMouseObj.GetType().Name & " DRAWSTOP n° " &
               underMouseObj.Tag.ToString & " : " & sender.Name
         Text = Text & "  " & underMouseObj.Location.ToString
@@ -482,9 +480,9 @@ Public Class FastControl
         Try
             ' DoDragDrop returns only when the drag ends. The new location comes from the click
             ' point c, not from where the mouse is released.
-            DoDragDrop(underMouseObj, DragDropEffects.Move)
-            underMouseObj.Location = c
-            underMouseObj.Refresh()
+            DoDragDrop(selectedObj1, DragDropEffects.Move)
+            selectedObj1.Location = c
+            selectedObj1.Refresh()
 
 
         Catch
@@ -798,14 +796,13 @@ Public Class FastControl
     End Sub
 
     ''' <summary>
-    ''' This is the first step of a move. It selects underMouseObj, the last hovered piece, rather
-    ''' than sender. So a click made before MouseHover has fired selects whatever was hovered
-    ''' before.
+    ''' This is the first step of a move. It selects the clicked piece, even when MouseHover has
+    ''' not fired on it yet.
     ''' </summary>
     Private Sub objectMouseDown(ByVal sender As PictureBox, ByVal e As System.EventArgs)
 
 
-        selectedObj1 = underMouseObj
+        selectedObj1 = sender
         Dim t As String
         t = selectedObj1.AccessibleName & " n° " & selectedObj1.Tag.ToString _
            & " : " & selectedObj1.Name
@@ -891,6 +888,7 @@ Public Class FastControl
 
         'Couplers
 
+        d = c
         For i = 0 To 29
             p.X = structures.coupler(i).x
             p.Y = structures.coupler(i).y
@@ -898,7 +896,7 @@ Public Class FastControl
                 dbug.RTB.Text += " Coupler " & i & "   x=" & p.X & "   y=" & p.Y _
                        & vbNewLine
                 c += 1
-                nbOfCouplers = c
+                nbOfCouplers = c - d
             End If
         Next
 
@@ -998,7 +996,7 @@ Public Class FastControl
                 Dim c As Point = t.location
                 c.Y += Grid
                 t.location = c
-                ' The drawstop Tag is the 1-based shown count, hence the subtraction.
+                ' The drawstop Tag is the 1-based stop number, hence the subtraction.
                 Dim i As Integer = Val(t.tag) - 1
                 structures.stopKnob(i).forcedX = c.X
                 structures.stopKnob(i).forcedY = c.Y

@@ -164,6 +164,36 @@ Public NotInheritable Class ProgramHost
         GetType(Control).GetMethod("OnMouseUp", flags).Invoke(target, {args})
     End Sub
 
+    <Runtime.InteropServices.DllImport("libX11.so.6")>
+    Private Shared Function XOpenDisplay(ByVal name As IntPtr) As IntPtr
+    End Function
+    <Runtime.InteropServices.DllImport("libX11.so.6")>
+    Private Shared Function XCloseDisplay(ByVal display As IntPtr) As Integer
+    End Function
+    <Runtime.InteropServices.DllImport("libXtst.so.6")>
+    Private Shared Function XTestFakeButtonEvent(ByVal display As IntPtr, ByVal button As UInteger, ByVal isPress As Boolean, ByVal delay As ULong) As Integer
+    End Function
+
+    ''' <summary>
+    ''' A real left click of the mouse at a point of a window, given through the X server as a
+    ''' user's hand gives it (a drag started on the press ends at the release); call on the UI thread.
+    ''' </summary>
+    Public Shared Sub ClickWithTheMouse(ByVal target As Control, ByVal point As Point)
+        Cursor.Position = target.PointToScreen(point)
+        Dim hand As New Thread(Sub()
+                                   Dim display As IntPtr = XOpenDisplay(IntPtr.Zero)
+                                   XTestFakeButtonEvent(display, 1, True, 0)
+                                   XTestFakeButtonEvent(display, 1, False, 0)
+                                   XCloseDisplay(display)
+                               End Sub)
+        hand.Start()
+        Dim until As Date = Now.AddSeconds(1)
+        Do While hand.IsAlive OrElse Now < until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+    End Sub
+
     ''' <summary>Answers a folder dialog with the folder, a message box with OK.</summary>
     Public Shared Sub ChooseFolderOrPressOk(ByVal dialog As Form, ByVal folder As String)
         If AllControls(dialog).OfType(Of TreeView)().Any() Then ChooseFolder(dialog, folder) Else PressOk(dialog)
