@@ -46,28 +46,28 @@ Module Create_inifile
                 H_DummyB = Microsoft.VisualBasic.Left(H_DummyA, 1)
             End While
             ' Each tag must open and close on one line: "<Name>Organ</Name>" loses 6 characters in
-            ' front and 7 at the end, leaving "Organ".
-            If Left(H_DummyA, 6) = "<Name>" Then
+            ' front and 7 at the end, leaving "Organ". A tag not closed on its line is skipped.
+            If Left(H_DummyA, 6) = "<Name>" And Right(H_DummyA, 7) = "</Name>" Then
                 H_DummyB = Right(H_DummyA, Len(H_DummyA) - 6)
                 H_DummyB = Left(H_DummyB, Len(H_DummyB) - 7)
                 FormCreatePat.TextBox_iName.Text = H_DummyB
             End If
-            If Left(H_DummyA, 11) = "<ShortName>" Then
+            If Left(H_DummyA, 11) = "<ShortName>" And Right(H_DummyA, 12) = "</ShortName>" Then
                 H_DummyB = Right(H_DummyA, Len(H_DummyA) - 11)
                 H_DummyB = Left(H_DummyB, Len(H_DummyB) - 12)
                 FormCreatePat.TextBox_iShortName.Text = H_DummyB
             End If
-            If Left(H_DummyA, 14) = "<SupplierName>" Then
+            If Left(H_DummyA, 14) = "<SupplierName>" And Right(H_DummyA, 15) = "</SupplierName>" Then
                 H_DummyB = Right(H_DummyA, Len(H_DummyA) - 14)
                 H_DummyB = Left(H_DummyB, Len(H_DummyB) - 15)
                 FormCreatePat.TextBox_iSupplierName.Text = H_DummyB
             End If
-            If Left(H_DummyA, 19) = "<PackageSupplierID>" Then
+            If Left(H_DummyA, 19) = "<PackageSupplierID>" And Right(H_DummyA, 20) = "</PackageSupplierID>" Then
                 H_DummyB = Right(H_DummyA, Len(H_DummyA) - 19)
                 H_DummyB = Left(H_DummyB, Len(H_DummyB) - 20)
                 FormCreatePat.TextBox_iSupplierID.Text = H_DummyB
             End If
-            If Left(H_DummyA, 16) = "<PackageVersion>" Then
+            If Left(H_DummyA, 16) = "<PackageVersion>" And Right(H_DummyA, 17) = "</PackageVersion>" Then
                 H_DummyB = Right(H_DummyA, Len(H_DummyA) - 16)
                 H_DummyB = Left(H_DummyB, Len(H_DummyB) - 17)
                 FormCreatePat.TextBox_iVersion.Text = H_DummyB

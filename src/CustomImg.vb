@@ -86,7 +86,7 @@ Public Class CustomImg
             PictureBoxCustomImage.Image = Image.FromFile(customImage.file)
             ' For a 1920x1080 file, LabelImageInfos shows "{Width=1920, Height=1080}" and the
             ' screen size boxes get 1920 and 1080.
-            Dim tempSize As Drawing.Size = Image.FromFile(customImage.file).Size
+            Dim tempSize As Drawing.Size = PictureBoxCustomImage.Image.Size
             LabelImageInfos.Text = tempSize.ToString
 
             ' The screen size changes here, on selection, so Cancel does not undo it.

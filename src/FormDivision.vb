@@ -21,44 +21,44 @@ Public Class FormDivision
     End Sub
 
     ''' <summary>
-    ''' CheckedChanged fires on both the button losing the check and the one gaining it, so
-    ''' show_values runs for each, but divNbr changes only for the one gaining it.
+    ''' CheckedChanged fires on both the button losing the check and the one gaining it; only the
+    ''' one gaining it sets divNbr and shows its values.
     ''' </summary>
     Private Sub RadioButtonPedal_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonPedal.CheckedChanged
         If RadioButtonPedal.Checked Then
             divNbr = 0
+            ' divNbr must be set before this call, because filling the text boxes raises their
+            ' TextChanged handlers, which store into manual(divNbr).
+            show_values(0)
         End If
-        ' divNbr must be set before this call, because filling the text boxes raises their
-        ' TextChanged handlers, which store into manual(divNbr).
-        show_values(0)
     End Sub
 
     Private Sub RadioButtonGreat_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonGreat.CheckedChanged
         If RadioButtonGreat.Checked Then
             divNbr = 1
+            show_values(1)
         End If
-        show_values(1)
     End Sub
 
     Private Sub RadioButtonSwell_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonSwell.CheckedChanged
         If RadioButtonSwell.Checked Then
             divNbr = 2
+            show_values(2)
         End If
-        show_values(2)
     End Sub
 
     Private Sub RadioButtonPositive_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonPositive.CheckedChanged
         If RadioButtonPositive.Checked Then
             divNbr = 3
+            show_values(3)
         End If
-        show_values(3)
     End Sub
 
     Private Sub RadioButtonChoir_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonChoir.CheckedChanged
         If RadioButtonChoir.Checked Then
             divNbr = 4
+            show_values(4)
         End If
-        show_values(4)
     End Sub
     ''' <summary>
     ''' Only the stored strings change. windEnabled and the visible text boxes stay as they are
@@ -142,13 +142,13 @@ Public Class FormDivision
         If str = "" Then
             str = "5"
         End If
-        ' IsNumeric runs first so that CInt below never receives text it cannot convert.
+        ' IsNumeric runs first so that CDbl below never receives text it cannot convert.
         If Not IsNumeric(str) Then
             str = "5"
         End If
-        ' CInt rounds before the range test, so "0.6" passes as 1 and is stored as typed. Anything
-        ' outside 1 to 20 stores "5".
-        If CInt(str) < 1 Or CInt(str) > 20 Then
+        ' The value is rounded before the range test, so "0.6" passes as 1 and is stored as typed.
+        ' Anything outside 1 to 20 stores "5", however large.
+        If Math.Round(CDbl(str)) < 1 Or Math.Round(CDbl(str)) > 20 Then
             str = "5"
         End If
         manual(divNbr).flowRateDiv = str

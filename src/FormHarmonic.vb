@@ -11,9 +11,10 @@ Public Class FormHarmonic
         ' An activeRank above the count would exceed Maximum, and assigning it to Value would
         ' throw ArgumentOutOfRangeException.
         If FormMain.activeRank <= FormMain.nbrRankInTheSet Then
-            ' Setting Value raises ValueChanged only when it differs, and that handler loads the
-            ' rank's six values.
+            ' Setting Value raises ValueChanged only when it differs, so the handler that loads the
+            ' rank's six values is also called when the selector already shows the active rank.
             UpDownHarmActRank.Value = FormMain.activeRank
+            UpDownHarmActRank_ValueChanged(UpDownHarmActRank, EventArgs.Empty)
             harmoActiveRank = FormMain.activeRank
             LabelHarmoActRank.Text = Rank(harmoActiveRank).rankName
         End If

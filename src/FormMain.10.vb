@@ -433,52 +433,51 @@ Partial Public Class FormMain
 
             'Load couplers definitions
             section = "COUPLERS" : default_value = "N"
-            ' Only "Y" changes a checkbox, and only to checked. A missing or "N" entry leaves that
-            ' coupler as it already was.
-            entry = "c01" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler01.Checked = True
-            entry = "c02" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler02.Checked = True
-            entry = "c03" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler03.Checked = True
-            entry = "c04" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler04.Checked = True
-            entry = "c05" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler05.Checked = True
-            entry = "c06" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler06.Checked = True
-            entry = "c07" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler07.Checked = True
-            entry = "c08" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler08.Checked = True
-            entry = "c09" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler09.Checked = True
-            entry = "c10" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler10.Checked = True
-            entry = "c11" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler11.Checked = True
-            entry = "c12" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler12.Checked = True
-            entry = "c13" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler13.Checked = True
-            entry = "c14" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler14.Checked = True
-            entry = "c15" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler15.Checked = True
-            entry = "c16" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler16.Checked = True
-            entry = "c17" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler17.Checked = True
-            entry = "c18" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler18.Checked = True
-            entry = "c19" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler19.Checked = True
-            entry = "c20" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler20.Checked = True
-            entry = "c21" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler21.Checked = True
-            entry = "c22" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler22.Checked = True
-            entry = "c23" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler23.Checked = True
-            entry = "c24" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler24.Checked = True
-            entry = "c25" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler25.Checked = True
-            entry = "c26" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler26.Checked = True
-            entry = "c27" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler27.Checked = True
-            entry = "c28" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler28.Checked = True
-            entry = "c29" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler29.Checked = True
-            entry = "c30" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler30.Checked = True
-            entry = "c31" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler31.Checked = True
-            entry = "c32" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler32.Checked = True
-            entry = "c33" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler33.Checked = True
-            entry = "c34" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler34.Checked = True
-            entry = "c35" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler35.Checked = True
-            entry = "c36" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler36.Checked = True
-            entry = "c37" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler37.Checked = True
-            entry = "c38" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler38.Checked = True
-            entry = "c39" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler39.Checked = True
-            entry = "c40" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler40.Checked = True
-            entry = "c41" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler41.Checked = True
-            entry = "c42" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler42.Checked = True
-            entry = "c43" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler43.Checked = True
-            entry = "c44" : If read_ini(file, section, entry, default_value).ToUpper = "Y" Then CheckBoxCoupler44.Checked = True
+            ' "Y" checks a coupler; a missing or "N" entry unchecks it.
+            entry = "c01" : CheckBoxCoupler01.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c02" : CheckBoxCoupler02.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c03" : CheckBoxCoupler03.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c04" : CheckBoxCoupler04.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c05" : CheckBoxCoupler05.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c06" : CheckBoxCoupler06.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c07" : CheckBoxCoupler07.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c08" : CheckBoxCoupler08.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c09" : CheckBoxCoupler09.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c10" : CheckBoxCoupler10.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c11" : CheckBoxCoupler11.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c12" : CheckBoxCoupler12.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c13" : CheckBoxCoupler13.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c14" : CheckBoxCoupler14.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c15" : CheckBoxCoupler15.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c16" : CheckBoxCoupler16.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c17" : CheckBoxCoupler17.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c18" : CheckBoxCoupler18.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c19" : CheckBoxCoupler19.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c20" : CheckBoxCoupler20.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c21" : CheckBoxCoupler21.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c22" : CheckBoxCoupler22.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c23" : CheckBoxCoupler23.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c24" : CheckBoxCoupler24.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c25" : CheckBoxCoupler25.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c26" : CheckBoxCoupler26.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c27" : CheckBoxCoupler27.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c28" : CheckBoxCoupler28.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c29" : CheckBoxCoupler29.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c30" : CheckBoxCoupler30.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c31" : CheckBoxCoupler31.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c32" : CheckBoxCoupler32.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c33" : CheckBoxCoupler33.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c34" : CheckBoxCoupler34.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c35" : CheckBoxCoupler35.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c36" : CheckBoxCoupler36.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c37" : CheckBoxCoupler37.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c38" : CheckBoxCoupler38.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c39" : CheckBoxCoupler39.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c40" : CheckBoxCoupler40.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c41" : CheckBoxCoupler41.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c42" : CheckBoxCoupler42.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c43" : CheckBoxCoupler43.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
+            entry = "c44" : CheckBoxCoupler44.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
 
             'Load the stops display
             activeManual = 1 : RadioButtonGreat.Checked = True

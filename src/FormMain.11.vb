@@ -746,9 +746,9 @@ CB85.MouseDown, CB84.MouseDown, CB83.MouseDown, CB82.MouseDown, CB81.MouseDown
 
             ' makes  this rank  to the active rank
             activeRank = stopnum
-            ' On a left click the percussive checkbox is loaded from the clicked stop before the
-            ' write-back further down. The value then passes through unchanged.
-            CheckBoxIsPercussive.Checked = stopRank(activeManual, stopnum).isPercu
+            ' On either click the percussive checkbox is loaded from the clicked stop's rank before
+            ' the write-back further down. The value then passes through unchanged.
+            CheckBoxIsPercussive.Checked = Rank(stopnum).isPercussive
 
         End If
         ' active stop is the last clicked
@@ -761,14 +761,14 @@ CB85.MouseDown, CB84.MouseDown, CB83.MouseDown, CB82.MouseDown, CB81.MouseDown
             '  our sender tells us which stop called the sub
             activeRank = stopnum
             ' It sets the active stop to be the one clicked on.
+            CheckBoxIsPercussive.Checked = Rank(stopnum).isPercussive
         End If
 
         ' The total counts lit stop buttons across every manual, because it is only adjusted on
         ' color changes and is never reset per manual here.
         TextBoxNbTotalStops.Text = totalStopsCount
         enclose_active_stops()
-        ' This stores the checkbox state into the clicked stop, not into activeRank. The two
-        ' differ only if activeRank was not reassigned above.
+        ' This stores the checkbox state into the clicked stop, which both clicks made activeRank.
         stopRank(activeManual, stopnum).isPercu = CheckBoxIsPercussive.Checked
         ' NumericUpDown.Value throws ArgumentOutOfRangeException when the stored truncationMode
         ' lies outside the control's Minimum..Maximum range.

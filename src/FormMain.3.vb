@@ -427,7 +427,7 @@ Partial Public Class FormMain
         Loop Until j > 4
         ' Knobs that still fit entirely left of the keyboards move there; the rest move 15 pixels
         ' right. The drawstops are then split on either side of the centred manuals.
-        For i = 0 To UBound(stopKnob) - 1
+        For i = 0 To UBound(stopKnob)
             If Not stopKnob(i).x = 0 Then
                 xDraw = stopKnob(i).x - zoneKeyboards.w
                 If (xDraw + customButton(knobSelectedStyle).w) < xPiston Then

@@ -20,7 +20,7 @@ Partial Public Class FormMain
         Button_Edit_ODF.BackColor = Color.IndianRed
         Button_Edit_ODF.Refresh()
         Button_Save_ODF.BackColor = Color.IndianRed
-        Button_Edit_ODF.Refresh()
+        Button_Save_ODF.Refresh()
 
         'PROGRESS BAR PARAMETERS
 

@@ -68,11 +68,11 @@ Partial Public Class FormMain
         ODF_Name = Trim(TextBoxOrganName.Text) & "-(" & uniqueID.ToString & ").CustomOrgan_Hauptwerk_xml"
 
         ' An existing ODF_Path is reused silently. Only a missing folder brings up the folder
-        ' browser.
+        ' browser, and cancelling it saves nothing.
         If My.Computer.FileSystem.DirectoryExists(ODF_Path) = True Then
             ' action
         Else
-            FolderBrowserDialog1.ShowDialog()
+            If FolderBrowserDialog1.ShowDialog() <> DialogResult.OK Then Exit Sub
             ODF_Path = FolderBrowserDialog1.SelectedPath
         End If
 
@@ -87,8 +87,8 @@ Partial Public Class FormMain
 
 
         ' Only one backup is kept. The old "_back" file is deleted first because RenameFile throws
-        ' when the target name already exists.
-        If My.Computer.FileSystem.FileExists(ODF_Full_Name) Then
+        ' when the target name already exists. An empty editor leaves both files as they are.
+        If My.Computer.FileSystem.FileExists(ODF_Full_Name) And FormODF.RTB.Text <> "" Then
             If My.Computer.FileSystem.FileExists(ODF_Full_Name & "_back") = True Then
                 My.Computer.FileSystem.DeleteFile(ODF_Full_Name & "_back")
             End If
@@ -102,9 +102,9 @@ Partial Public Class FormMain
         End If
 
         ' A VB string compared with Nothing is equal when it is empty, so an empty box shows both
-        ' messages. Saving goes on after them.
+        ' messages, and nothing is saved.
         If FormODF.RTB.Text = "" Then MsgBox("no ODF")
-        If FormODF.RTB.Text = Nothing Then MsgBox("ODF empty")
+        If FormODF.RTB.Text = Nothing Then MsgBox("ODF empty") : Exit Sub
         Try
             ' The button colour shows the state: orange while writing, red on failure, green once
             ' the length check below passes.

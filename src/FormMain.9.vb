@@ -148,6 +148,11 @@ Partial Public Class FormMain
             ' An enclosed stop gets a spinner value of at least 1.
             If NumericSwellBox.Value = 0 Then NumericSwellBox.Value = 1
             ' Joint à  enclose_active_stops
+        Else
+            structures.stopRank(activeManual, activeRank).enclosure = 0
+            LabelEnclosure.Text = ""
+            NumericSwellBox.Value = 0
+            NumericSwellBox.Enabled = False
         End If
 
     End Sub
@@ -158,6 +163,9 @@ Partial Public Class FormMain
         If CheckBoxIsPercussive.Checked Then
             ' Percussion is a per-rank setting, shared by every manual that uses the rank.
             structures.Rank(activeRank).isPercussive = CheckBoxIsPercussive.Checked
+        Else
+            structures.Rank(activeRank).isPercussive = False
+            structures.stopRank(activeManual, activeRank).isPercu = False
         End If
 
     End Sub

@@ -68,12 +68,15 @@ Public Class FormODF
         ' The button caption doubles as the search state. The three search captions start a fresh
         ' search, and any other caption continues from the last hit.
         If Me.ButtonFind.Text = "CHERCHER" Or Me.ButtonFind.Text = "RICERCARE" Or Me.ButtonFind.Text = "SEARCH" Then
-            startPoint = 1
-            ' The search starts at position 1, so a header at the very start of the text is not
-            ' found. Find returns -1 when nothing matches.
+            startPoint = 0
+            ' The search starts at position 0, so a header at the very start of the text is found,
+            ' and an empty text is searched too. Find returns -1 when nothing matches, and the
+            ' selection then keeps its look.
             searchPoint = Me.RTB.Find(searchedText, startPoint, RichTextBoxFinds.None)
-            Me.RTB.SelectionFont = New Font("Verdana", 12, FontStyle.Bold)
-            Me.RTB.SelectionColor = Color.Red
+            If searchPoint >= 0 Then
+                Me.RTB.SelectionFont = New Font("Verdana", 12, FontStyle.Bold)
+                Me.RTB.SelectionColor = Color.Red
+            End If
             Me.RTB.ScrollToCaret()
             memoPoint = searchPoint
             startPoint = searchPoint + 1
@@ -86,20 +89,25 @@ Public Class FormODF
                 If English Then Me.ButtonFind.Text = "NEXT"
                 If Italian Then Me.ButtonFind.Text = "PROSSIMO"
             End If
-            If memoPoint > 0 Then
+            If memoPoint >= 0 Then
                 Me.RTB.SelectionStart = memoPoint
                 Me.RTB.ScrollToCaret()
             End If
         Else
             startPoint = memoPoint + 1
-            ' A memoPoint of -1 (no match) or 0 gives a startPoint of 1 or less, so no further
-            ' search is made.
-            If startPoint > 1 Then
+            ' A memoPoint of -1 (no match) gives a startPoint of 0, so no further search is made.
+            ' Past the last match the button goes back to a fresh search.
+            If startPoint > 0 Then
                 searchPoint = Me.RTB.Find(searchedText, startPoint, RichTextBoxFinds.None)
                 Me.RTB.SelectionFont = New Font("Verdana", 12, FontStyle.Bold)
                 Me.RTB.SelectionColor = Color.Red
                 Me.RTB.ScrollToCaret()
                 memoPoint = searchPoint
+                If searchPoint < 0 Then
+                    If French Then Me.ButtonFind.Text = "CHERCHER"
+                    If English Then Me.ButtonFind.Text = "SEARCH"
+                    If Italian Then Me.ButtonFind.Text = "RICERCARE"
+                End If
             End If
         End If
 

@@ -53,9 +53,10 @@ Public Class FormPaths
                 Print(1, Label_Package.Text)
                 Label_Package.BackColor = Color.LightGreen
                 ' The main window gets the path only after the write succeeded; a failed write
-                ' leaves the colour and this field unchanged.
+                ' turns the label red and leaves this field unchanged.
                 FormMain.prefSampleSetFolder = Label_Package.Text
             Catch
+                Label_Package.BackColor = Color.Red
             Finally
                 ' Runs on success and failure so file number 1 is released for the next write.
                 FileClose(1)
@@ -91,6 +92,7 @@ Public Class FormPaths
                 Label_custom.BackColor = Color.LightGreen
                 FormMain.prefCustomOrganFolder = Label_custom.Text
             Catch
+                Label_custom.BackColor = Color.Red
             Finally
                 FileClose(1)
             End Try

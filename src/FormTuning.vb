@@ -38,6 +38,7 @@ Public Class FormTuning
 
         ' A zero p2 would never grow, so the second loop would never end.
         If p2 = 0 Then Exit Sub
+        LabelResult.Text = cents.ToString
 
         If p1 < p2 Then
             Do
@@ -48,7 +49,8 @@ Public Class FormTuning
         End If
 
         ' The first loop changed p1, so both values are read again. Only one branch can run; with
-        ' equal values neither runs and LabelResult keeps its text.
+        ' equal values neither runs and LabelResult shows 0. A higher sampleset 1 gives a negative
+        ' correction, which lowers it.
         p1 = NumericUpDown1.Value
         p2 = NumericUpDown2.Value
         If p1 > p2 Then
@@ -56,7 +58,7 @@ Public Class FormTuning
                 p2 = CDec(p2 * semiTonecoeff)
                 cents += 1
             Loop Until p2 >= p1
-            LabelResult.Text = cents.ToString
+            LabelResult.Text = (-cents).ToString
         End If
 
     End Sub

@@ -96,6 +96,12 @@ Public Class CodSettingsTests
                              ProgramHost.Main.Button_create_ODF.PerformClick()
                          End Sub)
         Assert.Equal(firstCodf, ProgramHost.OnUi(Function() Global.Ralvolia.My.MyProject.Forms.FormODF.RTB.Text))
+
+        ' A coupler ticked since is unticked by loading the file again.
+        ProgramHost.OnUi(Sub() ProgramHost.Main.CheckBoxCoupler17.Checked = True)
+        ProgramHost.AnswerDialogs(Sub() ProgramHost.Main.Menu_Load_Custom_Organ_Setting.PerformClick(), Sub(dialog) ProgramHost.TypeFileName(dialog, cod))
+        Assert.False(ProgramHost.OnUi(Function() ProgramHost.Main.CheckBoxCoupler17.Checked))
+        Assert.True(ProgramHost.OnUi(Function() ProgramHost.Main.CheckBoxCoupler16.Checked))
     End Sub
 
 End Class

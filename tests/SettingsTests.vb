@@ -39,6 +39,53 @@ Public Class SettingsTests
         Assert.Equal(0S, structures.stopRank(2, 2).tremulantID)
         Assert.Equal(0S, structures.stopRank(2, 2).tremulantModel)
         Assert.Equal("", ProgramHost.OnUi(Function() ProgramHost.Main.LabelTremulant.Text))
+
+        ' Unticking "enclosed" takes the stop out of its swell box.
+        ProgramHost.OnUi(Sub()
+                             ProgramHost.Main.CheckBoxIsEnclosed.Checked = False
+                             ProgramHost.Main.Button_create_ODF.PerformClick()
+                         End Sub)
+        Assert.Equal(0, structures.stopRank(2, 2).enclosure)
+        Assert.False(ProgramHost.OnUi(Function() ProgramHost.Main.NumericSwellBox.Enabled))
+        codf = Xml.Linq.XDocument.Parse(ProgramHost.OnUi(Function() Global.Ralvolia.My.MyProject.Forms.FormODF.RTB.Text))
+        flute = codf.Descendants("rank").First(Function(r) CStr(r.Element("Name")) = "3 Flute 4")
+        Assert.Equal("", CStr(flute.Element("Encl_EnclosureCode")))
+    End Sub
+
+    <Fact>
+    Public Sub PercussiveFollowsTheRankTickedUntickedOrRightClicked()
+        ProgramHost.OnUi(Sub()
+                             Dim m = ProgramHost.Main
+                             m.MenuOpenDefaultTemplate.PerformClick()
+                             m.MenuResetAll.PerformClick()
+                             m.RadioButtonGreat.Checked = True
+                             ' The pattern's percussive Carillon, clicked twice.
+                             ProgramHost.Click(m.cb06)
+                             ProgramHost.Click(m.cb06)
+                         End Sub)
+        Assert.True(structures.Rank(5).isPercussive)
+        Assert.True(ProgramHost.OnUi(Function() ProgramHost.Main.CheckBoxIsPercussive.Checked))
+
+        ProgramHost.OnUi(Sub()
+                             Dim m = ProgramHost.Main
+                             ProgramHost.Click(m.cb01)
+                             m.CheckBoxIsPercussive.Checked = True
+                             m.CheckBoxIsPercussive.Checked = False
+                             ' A right click on the Montre after the Carillon.
+                             ProgramHost.Click(m.cb06)
+                             ProgramHost.Click(m.cb02, MouseButtons.Right)
+                         End Sub)
+        Assert.False(structures.stopRank(1, 1).isPercu)
+        ProgramHost.OnUi(Sub()
+                             Dim m = ProgramHost.Main
+                             ProgramHost.Click(m.cb02)
+                             ProgramHost.Click(m.cb01)
+                             m.Button_create_ODF.PerformClick()
+                         End Sub)
+        Assert.False(structures.Rank(0).isPercussive)
+        Dim codf = Xml.Linq.XDocument.Parse(ProgramHost.OnUi(Function() Global.Ralvolia.My.MyProject.Forms.FormODF.RTB.Text))
+        Dim percussive = Function(rank As Integer) CStr(codf.Descendants("rank").First(Function(r) CStr(r.Element("Name")).EndsWith(" " & structures.Rank(rank).rankName)).Element("IsPercussive"))
+        Assert.Equal({"N", "N", "Y"}, {percussive(0), percussive(1), percussive(5)})
     End Sub
 
     <Fact>

@@ -38,6 +38,65 @@ Public Class ToolWindowTests
     End Sub
 
     <Fact>
+    Public Sub PreviewPlacesTheClickedPieceWhereTheBackgroundIsClickedAndAHiddenStopMovesNoOther()
+        ProgramHost.OnUi(Sub()
+                             ProgramHost.Main.MenuOpenDefaultTemplate.PerformClick()
+                             ProgramHost.Main.MenuResetAll.PerformClick()
+                             ProgramHost.Click(ProgramHost.Main.cb01)
+                             ProgramHost.Click(ProgramHost.Main.cb02)
+                             ProgramHost.Main.Button_create_ODF.PerformClick()
+                             ProgramHost.Main.ButtonFastControl.PerformClick()
+                         End Sub)
+        Dim preview = ProgramHost.OnUi(Function() Forms.FastControl)
+        Dim drawstop = Function(number As Integer) ProgramHost.OnUi(Function() preview.Controls.OfType(Of PictureBox)().First(Function(p) p.AccessibleName = "DRAWSTOP" AndAlso CInt(p.Tag) = number))
+        Dim first = drawstop(1)
+        Dim second = drawstop(2)
+        Dim secondAt As Point = second.Location
+
+        ' A click on a piece the mouse has not rested on yet selects that piece.
+        ProgramHost.OnUi(Sub() ProgramHost.Click(first))
+        Assert.Contains(first.Name.ToUpper, ProgramHost.OnUi(Function() preview.Text))
+        ' The selected piece is placed, not the one the mouse rested on last.
+        ProgramHost.OnUi(Sub()
+                             ProgramHost.Raise(second, "OnMouseHover")
+                             ProgramHost.ClickWithTheMouse(preview, New Point(305, 405))
+                         End Sub)
+        Assert.Equal(New Point(300, 400), ProgramHost.OnUi(Function() first.Location))
+        Assert.Equal({300, 400}, {structures.stopKnob(0).x, structures.stopKnob(0).y})
+        Assert.Equal(secondAt, ProgramHost.OnUi(Function() second.Location))
+        Assert.Equal({secondAt.X, secondAt.Y}, {structures.stopKnob(1).x, structures.stopKnob(1).y})
+
+        ' In a new window with nothing selected, a background click only asks for a selection.
+        ProgramHost.OnUi(Sub()
+                             preview.CloseTheWindowToolStripMenuItem1.PerformClick()
+                             ProgramHost.Main.ButtonFastControl.PerformClick()
+                         End Sub)
+        preview = ProgramHost.OnUi(Function() Forms.FastControl)
+        second = drawstop(2)
+        Dim shown = ProgramHost.AnswerDialogs(Sub()
+                                                  ProgramHost.Raise(second, "OnMouseHover")
+                                                  ProgramHost.ClickWithTheMouse(preview, New Point(505, 305))
+                                              End Sub, AddressOf ProgramHost.PressOk)
+        Assert.True(shown.Count = 1 AndAlso shown(0).Contains("select an object first"), String.Join(vbLf, shown))
+        Assert.Equal(secondAt, ProgramHost.OnUi(Function() second.Location))
+
+        ' A stop placed at x = 0 is hidden when the window opens again; a group move then moves
+        ' each shown stop's own entry.
+        ProgramHost.OnUi(Sub()
+                             ProgramHost.Click(drawstop(1))
+                             ProgramHost.ClickWithTheMouse(preview, New Point(5, 405))
+                             preview.CloseTheWindowToolStripMenuItem1.PerformClick()
+                             ProgramHost.Main.ButtonFastControl.PerformClick()
+                         End Sub)
+        preview = ProgramHost.OnUi(Function() Forms.FastControl)
+        Assert.Equal({2}, ProgramHost.OnUi(Function() preview.Controls.OfType(Of PictureBox)().Where(Function(p) p.AccessibleName = "DRAWSTOP").Select(Function(p) CInt(p.Tag)).ToArray()))
+        ProgramHost.OnUi(Sub() preview.MoveDrawstopDown.PerformClick())
+        Assert.Equal({0, 400}, {structures.stopKnob(0).x, structures.stopKnob(0).y})
+        Assert.Equal({secondAt.X, secondAt.Y + structures.Grid}, {structures.stopKnob(1).x, structures.stopKnob(1).y})
+        ProgramHost.OnUi(Sub() preview.CloseTheWindowToolStripMenuItem1.PerformClick())
+    End Sub
+
+    <Fact>
     Public Sub TuningResultOf415Against440IsAddedToTheActiveStopsPitchBoxes()
         ProgramHost.OnUi(Sub()
                              ProgramHost.Main.MenuOpenDefaultTemplate.PerformClick()
@@ -52,6 +111,16 @@ Public Class ToolWindowTests
                              tuning.NumericUpDown2.Value = 440
                          End Sub)
         Assert.Equal("102", ProgramHost.OnUi(Function() tuning.LabelResult.Text))
+        ' A sampleset 1 tuned higher needs the correction that lowers it.
+        ProgramHost.OnUi(Sub()
+                             tuning.NumericUpDown1.Value = 440
+                             tuning.NumericUpDown2.Value = 415
+                         End Sub)
+        Assert.Equal("-102", ProgramHost.OnUi(Function() tuning.LabelResult.Text))
+        ProgramHost.OnUi(Sub()
+                             tuning.NumericUpDown2.Value = 440
+                             tuning.NumericUpDown1.Value = 415
+                         End Sub)
 
         ProgramHost.OnUi(Sub() tuning.Menu_ResultInDetune36And96.PerformClick())
         Assert.Equal((active.pitch36 + 102).ToString, ProgramHost.OnUi(Function() ProgramHost.Main.TextBoxPitch36.Text))
@@ -138,8 +207,18 @@ Public Class ToolWindowTests
                              harmonic.UpDownHarmo36dB.Value = 6
                              harmonic.UpDownHarmo96Wind.Value = -3
                              harmonic.ButtonHarmoValidate.PerformClick()
+                             harmonic.UpDownHarmActRank.Value = 0
+                             harmonic.UpDownHarmo36dB.Value = 4
+                             harmonic.ButtonHarmoValidate.PerformClick()
                              harmonic.CloseThisWindowToolStripMenuItem.PerformClick()
                          End Sub)
+        ' Opened on the first rank, where the selector starts, the window shows that rank's values.
+        ProgramHost.OnUi(Sub()
+                             ProgramHost.Click(ProgramHost.Main.cb01)
+                             ProgramHost.Main.Menu_HarmonicShaping.PerformClick()
+                         End Sub)
+        Assert.Equal(4D, ProgramHost.OnUi(Function() Forms.FormHarmonic.UpDownHarmo36dB.Value))
+        ProgramHost.OnUi(Sub() Forms.FormHarmonic.CloseThisWindowToolStripMenuItem.PerformClick())
 
         ProgramHost.OnUi(Sub() ProgramHost.Main.Menu_WindModel.PerformClick())
         Dim wind = ProgramHost.OnUi(Function() Forms.FormDivision)
@@ -148,6 +227,10 @@ Public Class ToolWindowTests
                              wind.RadioButtonSwell.Checked = True
                              wind.TextBoxCubed.Text = "3.5"
                              wind.TextBoxFlowRate.Text = "30"
+                         End Sub)
+        Assert.Equal("5", structures.manual(Manuals.iii_Swell).flowRateDiv)
+        ProgramHost.OnUi(Sub()
+                             wind.TextBoxFlowRate.Text = "99999999999"
                              wind.Menu_CloseThisWindow.PerformClick()
                          End Sub)
         Assert.Equal("5", structures.manual(Manuals.iii_Swell).flowRateDiv)
@@ -188,6 +271,30 @@ Public Class ToolWindowTests
         ProgramHost.AnswerDialogs(Sub() ProgramHost.Main.Menu_Open_a_Codf.PerformClick(), Sub(dialog) ProgramHost.TypeFileName(dialog, saved))
         Assert.Contains("<Name>Gedackt</Name>", ProgramHost.OnUi(Function() Forms.FormODF.RTB.Text))
         Assert.True(ProgramHost.OnUi(Function() Forms.FormODF.Visible))
+
+        ' Saving an emptied editor says so and leaves the saved file and its backup as they were.
+        Dim backup As String = saved & "_back"
+        Dim backupBefore As String = If(File.Exists(backup), File.ReadAllText(backup), Nothing)
+        ProgramHost.OnUi(Sub() Forms.FormODF.RTB.Text = "")
+        Dim shown = ProgramHost.AnswerDialogs(Sub() Forms.FormODF.Button_Save_ODF.PerformClick(), AddressOf ProgramHost.PressOk)
+        Assert.True(shown.Count = 2 AndAlso shown(0).Contains("no ODF") AndAlso shown(1).Contains("ODF empty"), String.Join(vbLf, shown))
+        Assert.Contains("<Name>Gedackt</Name>", File.ReadAllText(saved))
+        Assert.Equal(backupBefore, If(File.Exists(backup), File.ReadAllText(backup), Nothing))
+
+        ' With the start's folder, which does not exist here, cancelling the folder dialog saves nothing.
+        Dim name As String = ProgramHost.OnUi(Function() ProgramHost.Main.ODF_Name)
+        Try
+            ProgramHost.AnswerDialogs(Sub() ProgramHost.Main.Menu_Open_a_Codf.PerformClick(), Sub(dialog) ProgramHost.TypeFileName(dialog, saved))
+            ProgramHost.OnUi(Sub() ProgramHost.Main.ODF_Path = "D:/hauptwerk/HauptwerkUserData/CustomOrganDefinitions/")
+            shown = ProgramHost.AnswerDialogs(Sub() Forms.FormODF.Button_Save_ODF.PerformClick(),
+                                              Sub(dialog) ProgramHost.Press(dialog, If(ProgramHost.AllControls(dialog).OfType(Of TreeView)().Any(), "Cancel", "OK")))
+            Assert.True(shown.Count = 1, String.Join(vbLf, shown))
+            Assert.Equal("D:/hauptwerk/HauptwerkUserData/CustomOrganDefinitions/", ProgramHost.OnUi(Function() ProgramHost.Main.ODF_Path))
+            Assert.False(File.Exists("/" & name))
+        Finally
+            File.Delete("/" & name)
+            ProgramHost.OnUi(Sub() ProgramHost.Main.ODF_Path = folder)
+        End Try
     End Sub
 
     <Fact>
