@@ -390,9 +390,10 @@ Partial Public Class FormMain
         maxProgress = 2  ' zone_couplers, zone_knobs_generaux
 
         maxProgress = maxProgress + 1 ' organ
-        ' Each checked manual adds one step. Five manuals at most adds 5.
+        ' The Great, which CREATE_ODF_ always writes, and each other checked manual add one step.
+        ' Five manuals at most adds 5.
         If CheckBox_Add_Pedal.Checked Then maxProgress = maxProgress + 1 ' zones_manual
-        If CheckBox_Add_Great.Checked Then maxProgress = maxProgress + 1 ' zones_manual
+        maxProgress = maxProgress + 1 ' zones_manual
         If CheckBox_Add_Swell.Checked Then maxProgress = maxProgress + 1 ' zones_manual
         If CheckBox_Add_Positive.Checked Then maxProgress = maxProgress + 1 ' zones_manual
         If CheckBox_Add_Choir.Checked Then maxProgress = maxProgress + 1 ' zones_manual
@@ -412,8 +413,8 @@ Partial Public Class FormMain
 
         ' Value is set to 0 so the bar starts empty. This is within range because Minimum is 0.
         ProgressBar.Value = 0
-        ' With no manual checked and no stops, the maximum is 2 + 1 + 1 + 5 + 2 = 11. Checking
-        ' Pedal and Great and adding the 90 stop steps above gives 103.
+        ' With no other manual checked and no stops, the maximum is 2 + 1 + 1 + 1 + 5 + 2 = 12.
+        ' Checking Pedal and adding the 90 stop steps above gives 103.
         ProgressBar.Maximum = maxProgress
         ProgressBar.Visible = True
 

@@ -107,6 +107,17 @@ Public Class CodfTests
         Assert.All(refs("KeyboardStyleID", "customdisplaykeyboardstyle"), Sub(id) Assert.Contains(id, keyboardStyles))
         Dim rankIDs = values("rank", "RankID")
         Assert.All(refs("RankID", "rank"), Sub(id) Assert.Contains(id, rankIDs))
+
+        ' With the Great unticked and no stop, the Great division is still written, and the bar
+        ' has room for its step.
+        Dim bare As String = ProgramHost.OnUi(Function()
+                                                  ProgramHost.Main.MenuOpenDefaultTemplate.PerformClick()
+                                                  SetBox(ProgramHost.Main.CheckBox_Add_Great, False)
+                                                  ProgramHost.Main.Button_create_ODF.PerformClick()
+                                                  SetBox(ProgramHost.Main.CheckBox_Add_Great, True)
+                                                  Return Odf.RTB.Text
+                                              End Function)
+        Assert.Contains("1", XDocument.Parse(bare).Descendants("division").Select(Function(x) CStr(x.Element("DivisionCode"))))
     End Sub
 
     <Fact>
