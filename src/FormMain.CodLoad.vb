@@ -63,31 +63,28 @@ Partial Public Class FormMain
         'Load maximum number of keys for this ODF
         For man = 0 To nbr_of_manuals - 1
             ' Manual 0 defaults to 32 keys and every other manual to 49.
-            If (man = 0) Then default_value = "32"
-            If (man > 0) Then default_value = "49"
+            If (man = Pedal) Then default_value = "32"
+            If (man > Pedal) Then default_value = "49"
             entry = "key(" & man & ")"
             manual(man).numberOfKeys = read_ini(file, section, entry, default_value)
 
             'Load manual
             entry = manual(man).name & "_Actived"
             default_value = "N"
-            Dim tempKey As String = read_ini(file, section, entry, default_value).ToString()
             ' Case-insensitive: "y" or "Y" activates the manual; anything else, including a
             ' missing entry, leaves it inactive.
-            If tempKey.ToUpper() = "Y" Then manual(man).is_Actived = True Else manual(man).is_Actived = False
+            manual(man).is_Actived = (read_ini(file, section, entry, default_value).ToUpper() = "Y")
 
             'Load Divisionals
             entry = manual(man).name & "_Divisionals"
             default_value = "10"
             Dim divisionalCount As Integer = read_ini(file, section, entry, default_value)
-            ' Only the first five manuals have a divisional control. NumericUpDown.Value throws
-            ' ArgumentOutOfRangeException for a value outside the control's Minimum..Maximum,
-            ' which also applies to the screen size controls below.
-            If man = 0 Then NumericPedal.Value = divisionalCount
-            If man = 1 Then NumericGreat.Value = divisionalCount
-            If man = 2 Then NumericSwell.Value = divisionalCount
-            If man = 3 Then NumericPositive.Value = divisionalCount
-            If man = 4 Then NumericChoir.Value = divisionalCount
+            ' Only the first five manuals have a divisional control.
+            If man = Pedal Then NumericPedal.Value = divisionalCount
+            If man = Great Then NumericGreat.Value = divisionalCount
+            If man = Swell Then NumericSwell.Value = divisionalCount
+            If man = Positive Then NumericPositive.Value = divisionalCount
+            If man = choir Then NumericChoir.Value = divisionalCount
         Next
 
         'Load screen settings
@@ -125,14 +122,14 @@ Partial Public Class FormMain
 
             entry = "imagePackage"
             default_value = "001154"
-            customImage.required = read_ini(file, section, entry, default_value).ToString()
+            customImage.required = read_ini(file, section, entry, default_value)
             entry = "imageFolder"
             default_value = ""
-            customImage.folder = read_ini(file, section, entry, default_value).ToString()
+            customImage.folder = read_ini(file, section, entry, default_value)
             entry = "imageFile"
-            customImage.file = read_ini(file, section, entry, default_value).ToString()
+            customImage.file = read_ini(file, section, entry, default_value)
             entry = "imageName"
-            customImage.name = read_ini(file, section, entry, default_value).ToString()
+            customImage.name = read_ini(file, section, entry, default_value)
 
             'If there is a problem with the image choose another style
             Try
@@ -204,9 +201,7 @@ Partial Public Class FormMain
             stopKnob(kn).y = read_ini(file, section, entry, default_value)
             stopKnob(kn).forcedY = stopKnob(kn).y
             entry = "SK_Style" & kn.ToString()
-            ' The integer is implicitly converted to the string "2". The same conversion happens
-            ' for tremulant styles and swellBoxModel.
-            default_value = 2
+            default_value = "2"
             stopKnob(kn).controlStyleID = read_ini(file, section, entry, default_value)
         Next
 
@@ -235,7 +230,7 @@ Partial Public Class FormMain
             entry = "TK_Y" & tm.ToString()
             tremulant(tm).y = read_ini(file, section, entry, default_value)
             tremulant(tm).forcedY = tremulant(tm).y
-            default_value = 2
+            default_value = "2"
             entry = "TK_Style" & tm.ToString()
             tremulant(tm).controlStyleID = read_ini(file, section, entry, default_value)
         Next
@@ -327,10 +322,9 @@ Partial Public Class FormMain
                     .rankName = read_ini(file, section, entry, default_value)
 
                     entry = "percussif" : default_value = ""
-                    Dim perc = read_ini(file, section, entry, default_value)
                     ' Only the exact text "True" marks the rank percussive. A missing entry or any
                     ' other case is False.
-                    If perc = "True" Then .isPercussive = True Else .isPercussive = False
+                    .isPercussive = (read_ini(file, section, entry, default_value) = "True")
 
                     entry = "releaseFolder" : default_value = ""
                     .NormalReleaseFolder = read_ini(file, section, entry, default_value)
@@ -368,16 +362,16 @@ Partial Public Class FormMain
                         'Is the box checked ?
                         section = "STOP_" & Format(man, "0") & Format(r, "00")
                         entry = "checked" : default_value = "N"
-                        Dim boxChecked = read_ini(file, section, entry, default_value).ToString().ToUpper()
-                        If boxChecked = "Y" Then
+                        Dim yesNo = read_ini(file, section, entry, default_value).ToUpper()
+                        If yesNo = "Y" Then
                             .boxChecked = True : manual(man).Has_Stops = True : totalStopsCount += 1
                         Else
                             .boxChecked = False
                         End If
 
                         'Is Stereo ?
-                        entry = "isStereo" : boxChecked = read_ini(file, section, entry, default_value)
-                        If boxChecked = "Y" Then .isStereo = True Else .isStereo = False
+                        entry = "isStereo" : yesNo = read_ini(file, section, entry, default_value)
+                        If yesNo = "Y" Then .isStereo = True Else .isStereo = False
 
                         'Pipes Layout ?
                         entry = "pipesLayout" : default_value = "1"
@@ -403,11 +397,10 @@ Partial Public Class FormMain
                         .transpo = read_ini(file, section, entry, default_value)
 
                         entry = "enclosure" : default_value = ""
-                        ' Val turns an empty or non-numeric entry into 0 before CInt.
                         .enclosure = CInt(Val(read_ini(file, section, entry, default_value)))
 
                         '2020 methods
-                        entry = "swellBoxModel" : default_value = 0
+                        entry = "swellBoxModel" : default_value = "0"
                         stopRank(man, r).swellBoxModel = read_ini(file, section, entry, default_value)
 
                         entry = "tremulant" : default_value = "0"
@@ -480,7 +473,7 @@ Partial Public Class FormMain
             entry = "c44" : CheckBoxCoupler44.Checked = (read_ini(file, section, entry, default_value).ToUpper = "Y")
 
             'Load the stops display
-            activeManual = 1 : RadioButtonGreat.Checked = True
+            activeManual = Great : RadioButtonGreat.Checked = True
             ' nbr_Of_Ranks is one past the last rank read from the file, the same extra index the
             ' stop loop covers.
             activeRank = nbr_Of_Ranks

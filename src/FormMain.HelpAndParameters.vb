@@ -100,8 +100,6 @@ Partial Public Class FormMain
     Private Sub help_HowToStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuHowToStart.Click
         Dim txt As String
         If French Then
-            ' The text is built line by line with vbCrLf. An empty string after vbCrLf gives a
-            ' blank line between the setup steps and the build steps.
             txt = "Au premier lancement de Fenverex, vous devez indiquer où Hauptwerk-4 range vos sample-sets et vos custom organs."
             txt &= vbCrLf & "Ensuite, ouvrez le menu Files et chargez le fichier pattern d'un orgue dont vous possedez le sample-set."
             txt &= vbCrLf & "Si vous n'avez pas de sample-sets, chargez Fenverex ou St-Anne Moseley Pattern."
@@ -398,8 +396,7 @@ Partial Public Class FormMain
 
         If TextBoxMediumDuration.Text = "" Then Exit Sub
         Dim duration As Integer
-        ' Val returns a Double that is rounded into the Integer, so "1999.6" becomes 2000 and is
-        ' cleared.
+        ' "1999.6" is rounded to 2000 and cleared.
         duration = Val(TextBoxMediumDuration.Text)
         If duration < 1 Or duration > 1999 Then
             TextBoxMediumDuration.Text = ""
@@ -408,14 +405,14 @@ Partial Public Class FormMain
     End Sub
 
     ''' <summary>
-    ''' Stores into Rank(activeRank) only when Val gives a value above 0 and below manualBasicCode.
+    ''' Stores into Rank(activeRank) only when Val gives a value above 0 and below 2000.
     ''' Otherwise the rank keeps its previous duration. Clearing the box in the Leave handler raises
     ''' this event with Val("") = 0, so a rejected entry leaves the stored duration as it was.
     ''' </summary>
     Private Sub TextBoxMediumDuration_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxMediumDuration.TextChanged
         Dim duration As Integer
         duration = Val(TextBoxMediumDuration.Text)
-        If duration > 0 And duration < manualBasicCode Then
+        If duration > 0 And duration < 2000 Then
             Rank(activeRank).mediumDuration = duration
         End If
 

@@ -101,8 +101,7 @@ Partial Public Class FormMain
 
         End If
 
-        ' A VB string compared with Nothing is equal when it is empty, so an empty box shows both
-        ' messages, and nothing is saved.
+        ' An empty box shows both messages, and nothing is saved.
         If FormODF.RTB.Text = "" Then MsgBox("no ODF")
         If FormODF.RTB.Text = Nothing Then MsgBox("ODF empty") : Exit Sub
         Try
@@ -138,7 +137,6 @@ Partial Public Class FormMain
             ' DoEvents lets the form repaint the progress bar between attempts.
             System.Windows.Forms.Application.DoEvents()
         Loop
-        Button_Save_ODF.BackColor = Color.ForestGreen
         Button_Save_ODF.BackColor = Color.ForestGreen
         ' The size reported is the byte count from the last measurement, not the character count.
         If French Then MsgBox("Votre ODF a été sauvegardé comme : " & vbCrLf & ODF_Full_Name & vbCrLf & "Taille du fichier ODF = " & lenFile.ToString & vbCrLf & FormODF.RTB.Lines.Count & " lignes de code XML.")
@@ -194,11 +192,11 @@ Partial Public Class FormMain
     Private Sub CheckBox_Add_Swell_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Add_Swell.CheckedChanged
 
         If CheckBox_Add_Swell.Checked = True Then
-            manual(2).is_Actived = True
+            manual(Swell).is_Actived = True
             CheckBox_Add_Swell.BackColor = Color.DarkGreen
             RadioButtonSwell.Enabled = True
         Else
-            manual(2).is_Actived = False
+            manual(Swell).is_Actived = False
             CheckBox_Add_Swell.BackColor = Color.LightGreen
             RadioButtonSwell.Enabled = False
         End If
@@ -206,27 +204,27 @@ Partial Public Class FormMain
         TextBoxKeySwell.BackColor = CheckBox_Add_Swell.BackColor
 
         ' Couplers 10 to 12 depend on the Swell alone.
-        CheckBoxCoupler10.Enabled = manual(2).is_Actived
-        CheckBoxCoupler11.Enabled = manual(2).is_Actived
-        CheckBoxCoupler12.Enabled = manual(2).is_Actived
-        CheckBoxCoupler13.Enabled = manual(2).is_Actived And manual(0).is_Actived
-        CheckBoxCoupler14.Enabled = manual(2).is_Actived And manual(0).is_Actived
-        CheckBoxCoupler15.Enabled = manual(2).is_Actived And manual(0).is_Actived
-        CheckBoxCoupler16.Enabled = manual(2).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler17.Enabled = manual(2).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler18.Enabled = manual(2).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler26.Enabled = manual(2).is_Actived And manual(3).is_Actived
-        CheckBoxCoupler30.Enabled = manual(2).is_Actived And manual(4).is_Actived
-        CheckBoxCoupler31.Enabled = manual(2).is_Actived And manual(3).is_Actived
-        CheckBoxCoupler32.Enabled = manual(2).is_Actived And manual(3).is_Actived
-        CheckBoxCoupler33.Enabled = manual(2).is_Actived And manual(3).is_Actived
-        CheckBoxCoupler35.Enabled = manual(2).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler37.Enabled = manual(2).is_Actived And manual(4).is_Actived
-        CheckBoxCoupler38.Enabled = manual(2).is_Actived And manual(0).is_Actived
-        CheckBoxCoupler40.Enabled = manual(2).is_Actived And manual(0).is_Actived
-        CheckBoxCoupler42.Enabled = manual(2).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler43.Enabled = manual(2).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler44.Enabled = manual(2).is_Actived And manual(3).is_Actived
+        CheckBoxCoupler10.Enabled = manual(Swell).is_Actived
+        CheckBoxCoupler11.Enabled = manual(Swell).is_Actived
+        CheckBoxCoupler12.Enabled = manual(Swell).is_Actived
+        CheckBoxCoupler13.Enabled = manual(Swell).is_Actived And manual(Pedal).is_Actived
+        CheckBoxCoupler14.Enabled = manual(Swell).is_Actived And manual(Pedal).is_Actived
+        CheckBoxCoupler15.Enabled = manual(Swell).is_Actived And manual(Pedal).is_Actived
+        CheckBoxCoupler16.Enabled = manual(Swell).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler17.Enabled = manual(Swell).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler18.Enabled = manual(Swell).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler26.Enabled = manual(Swell).is_Actived And manual(Positive).is_Actived
+        CheckBoxCoupler30.Enabled = manual(Swell).is_Actived And manual(choir).is_Actived
+        CheckBoxCoupler31.Enabled = manual(Swell).is_Actived And manual(Positive).is_Actived
+        CheckBoxCoupler32.Enabled = manual(Swell).is_Actived And manual(Positive).is_Actived
+        CheckBoxCoupler33.Enabled = manual(Swell).is_Actived And manual(Positive).is_Actived
+        CheckBoxCoupler35.Enabled = manual(Swell).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler37.Enabled = manual(Swell).is_Actived And manual(choir).is_Actived
+        CheckBoxCoupler38.Enabled = manual(Swell).is_Actived And manual(Pedal).is_Actived
+        CheckBoxCoupler40.Enabled = manual(Swell).is_Actived And manual(Pedal).is_Actived
+        CheckBoxCoupler42.Enabled = manual(Swell).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler43.Enabled = manual(Swell).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler44.Enabled = manual(Swell).is_Actived And manual(Positive).is_Actived
 
 
 
@@ -235,11 +233,11 @@ Partial Public Class FormMain
     Private Sub CheckBox_Add_Positive_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Add_Positive.CheckedChanged
 
         If CheckBox_Add_Positive.Checked = True Then
-            manual(3).is_Actived = True
+            manual(Positive).is_Actived = True
             CheckBox_Add_Positive.BackColor = Color.DarkBlue
             RadioButtonPositive.Enabled = True
         Else
-            manual(3).is_Actived = False
+            manual(Positive).is_Actived = False
             CheckBox_Add_Positive.BackColor = Color.LightSteelBlue
             RadioButtonPositive.Enabled = False
         End If
@@ -247,19 +245,19 @@ Partial Public Class FormMain
         ' The key-count box takes the checkbox colour, so it changes with the on or off state.
         TextBoxKeyPosit.BackColor = CheckBox_Add_Positive.BackColor
 
-        CheckBoxCoupler19.Enabled = manual(3).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler20.Enabled = manual(3).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler21.Enabled = manual(3).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler25.Enabled = manual(3).is_Actived And manual(0).is_Actived
-        CheckBoxCoupler26.Enabled = manual(3).is_Actived And manual(2).is_Actived
+        CheckBoxCoupler19.Enabled = manual(Positive).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler20.Enabled = manual(Positive).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler21.Enabled = manual(Positive).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler25.Enabled = manual(Positive).is_Actived And manual(Pedal).is_Actived
+        CheckBoxCoupler26.Enabled = manual(Positive).is_Actived And manual(Swell).is_Actived
         ' Coupler 27 depends on the Positive alone.
-        CheckBoxCoupler27.Enabled = manual(3).is_Actived
-        CheckBoxCoupler28.Enabled = manual(3).is_Actived And manual(4).is_Actived
-        CheckBoxCoupler31.Enabled = manual(3).is_Actived And manual(2).is_Actived
-        CheckBoxCoupler32.Enabled = manual(3).is_Actived And manual(2).is_Actived
-        CheckBoxCoupler33.Enabled = manual(3).is_Actived And manual(2).is_Actived
-        CheckBoxCoupler41.Enabled = manual(3).is_Actived And manual(0).is_Actived
-        CheckBoxCoupler44.Enabled = manual(3).is_Actived And manual(2).is_Actived
+        CheckBoxCoupler27.Enabled = manual(Positive).is_Actived
+        CheckBoxCoupler28.Enabled = manual(Positive).is_Actived And manual(choir).is_Actived
+        CheckBoxCoupler31.Enabled = manual(Positive).is_Actived And manual(Swell).is_Actived
+        CheckBoxCoupler32.Enabled = manual(Positive).is_Actived And manual(Swell).is_Actived
+        CheckBoxCoupler33.Enabled = manual(Positive).is_Actived And manual(Swell).is_Actived
+        CheckBoxCoupler41.Enabled = manual(Positive).is_Actived And manual(Pedal).is_Actived
+        CheckBoxCoupler44.Enabled = manual(Positive).is_Actived And manual(Swell).is_Actived
 
 
     End Sub
@@ -267,24 +265,24 @@ Partial Public Class FormMain
     Private Sub CheckBox_Add_Choir_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Add_Choir.CheckedChanged
 
         If CheckBox_Add_Choir.Checked = True Then
-            manual(4).is_Actived = True
+            manual(choir).is_Actived = True
             CheckBox_Add_Choir.BackColor = Color.DarkMagenta
             RadioButtonChoir.Enabled = True
         Else
-            manual(4).is_Actived = False
+            manual(choir).is_Actived = False
             CheckBox_Add_Choir.BackColor = Color.Plum
             RadioButtonChoir.Enabled = False
         End If
 
         TextBoxKeyChoir.BackColor = CheckBox_Add_Choir.BackColor
 
-        CheckBoxCoupler22.Enabled = manual(4).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler23.Enabled = manual(4).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler24.Enabled = manual(4).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler28.Enabled = manual(4).is_Actived And manual(3).is_Actived
-        CheckBoxCoupler29.Enabled = manual(4).is_Actived And manual(0).is_Actived
-        CheckBoxCoupler30.Enabled = manual(4).is_Actived And manual(2).is_Actived
-        CheckBoxCoupler37.Enabled = manual(4).is_Actived And manual(2).is_Actived
+        CheckBoxCoupler22.Enabled = manual(choir).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler23.Enabled = manual(choir).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler24.Enabled = manual(choir).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler28.Enabled = manual(choir).is_Actived And manual(Positive).is_Actived
+        CheckBoxCoupler29.Enabled = manual(choir).is_Actived And manual(Pedal).is_Actived
+        CheckBoxCoupler30.Enabled = manual(choir).is_Actived And manual(Swell).is_Actived
+        CheckBoxCoupler37.Enabled = manual(choir).is_Actived And manual(Swell).is_Actived
 
         PanelCouplers_Paint(Nothing, Nothing)
 
@@ -296,53 +294,53 @@ Partial Public Class FormMain
     ''' </summary>
     Private Sub CheckBox_Add_Great_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Add_Great.CheckedChanged
 
-        manual(1).is_Actived = CheckBox_Add_Great.Checked
+        manual(Great).is_Actived = CheckBox_Add_Great.Checked
 
-        CheckBoxCoupler04.Enabled = manual(1).is_Actived
-        CheckBoxCoupler05.Enabled = manual(1).is_Actived
-        CheckBoxCoupler06.Enabled = manual(1).is_Actived
-        CheckBoxCoupler07.Enabled = manual(1).is_Actived And manual(0).is_Actived
-        CheckBoxCoupler08.Enabled = manual(1).is_Actived And manual(0).is_Actived
-        CheckBoxCoupler09.Enabled = manual(1).is_Actived And manual(0).is_Actived
-        CheckBoxCoupler16.Enabled = manual(1).is_Actived And manual(2).is_Actived
-        CheckBoxCoupler17.Enabled = manual(1).is_Actived And manual(2).is_Actived
-        CheckBoxCoupler18.Enabled = manual(1).is_Actived And manual(2).is_Actived
-        CheckBoxCoupler19.Enabled = manual(1).is_Actived And manual(3).is_Actived
-        CheckBoxCoupler20.Enabled = manual(1).is_Actived And manual(3).is_Actived
-        CheckBoxCoupler21.Enabled = manual(1).is_Actived And manual(3).is_Actived
-        CheckBoxCoupler22.Enabled = manual(1).is_Actived And manual(4).is_Actived
-        CheckBoxCoupler23.Enabled = manual(1).is_Actived And manual(4).is_Actived
-        CheckBoxCoupler24.Enabled = manual(1).is_Actived And manual(4).is_Actived
-        CheckBoxCoupler35.Enabled = manual(1).is_Actived And manual(2).is_Actived
-        CheckBoxCoupler36.Enabled = manual(1).is_Actived And manual(0).is_Actived
-        CheckBoxCoupler39.Enabled = manual(1).is_Actived And manual(0).is_Actived
-        CheckBoxCoupler42.Enabled = manual(1).is_Actived And manual(2).is_Actived
-        CheckBoxCoupler43.Enabled = manual(1).is_Actived And manual(2).is_Actived
+        CheckBoxCoupler04.Enabled = manual(Great).is_Actived
+        CheckBoxCoupler05.Enabled = manual(Great).is_Actived
+        CheckBoxCoupler06.Enabled = manual(Great).is_Actived
+        CheckBoxCoupler07.Enabled = manual(Great).is_Actived And manual(Pedal).is_Actived
+        CheckBoxCoupler08.Enabled = manual(Great).is_Actived And manual(Pedal).is_Actived
+        CheckBoxCoupler09.Enabled = manual(Great).is_Actived And manual(Pedal).is_Actived
+        CheckBoxCoupler16.Enabled = manual(Great).is_Actived And manual(Swell).is_Actived
+        CheckBoxCoupler17.Enabled = manual(Great).is_Actived And manual(Swell).is_Actived
+        CheckBoxCoupler18.Enabled = manual(Great).is_Actived And manual(Swell).is_Actived
+        CheckBoxCoupler19.Enabled = manual(Great).is_Actived And manual(Positive).is_Actived
+        CheckBoxCoupler20.Enabled = manual(Great).is_Actived And manual(Positive).is_Actived
+        CheckBoxCoupler21.Enabled = manual(Great).is_Actived And manual(Positive).is_Actived
+        CheckBoxCoupler22.Enabled = manual(Great).is_Actived And manual(choir).is_Actived
+        CheckBoxCoupler23.Enabled = manual(Great).is_Actived And manual(choir).is_Actived
+        CheckBoxCoupler24.Enabled = manual(Great).is_Actived And manual(choir).is_Actived
+        CheckBoxCoupler35.Enabled = manual(Great).is_Actived And manual(Swell).is_Actived
+        CheckBoxCoupler36.Enabled = manual(Great).is_Actived And manual(Pedal).is_Actived
+        CheckBoxCoupler39.Enabled = manual(Great).is_Actived And manual(Pedal).is_Actived
+        CheckBoxCoupler42.Enabled = manual(Great).is_Actived And manual(Swell).is_Actived
+        CheckBoxCoupler43.Enabled = manual(Great).is_Actived And manual(Swell).is_Actived
 
     End Sub
 
     Private Sub CheckBox_Add_Pedal_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox_Add_Pedal.CheckedChanged
 
-        manual(0).is_Actived = CheckBox_Add_Pedal.Checked
+        manual(Pedal).is_Actived = CheckBox_Add_Pedal.Checked
 
         ' Couplers 01 to 03 and 34 depend on the Pedal alone.
-        CheckBoxCoupler01.Enabled = manual(0).is_Actived
-        CheckBoxCoupler02.Enabled = manual(0).is_Actived
-        CheckBoxCoupler03.Enabled = manual(0).is_Actived
-        CheckBoxCoupler07.Enabled = manual(0).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler08.Enabled = manual(0).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler09.Enabled = manual(0).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler13.Enabled = manual(0).is_Actived And manual(2).is_Actived
-        CheckBoxCoupler14.Enabled = manual(0).is_Actived And manual(2).is_Actived
-        CheckBoxCoupler15.Enabled = manual(0).is_Actived And manual(2).is_Actived
-        CheckBoxCoupler25.Enabled = manual(0).is_Actived And manual(3).is_Actived
-        CheckBoxCoupler29.Enabled = manual(0).is_Actived And manual(4).is_Actived
-        CheckBoxCoupler34.Enabled = manual(0).is_Actived
-        CheckBoxCoupler36.Enabled = manual(0).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler38.Enabled = manual(0).is_Actived And manual(2).is_Actived
-        CheckBoxCoupler39.Enabled = manual(0).is_Actived And manual(1).is_Actived
-        CheckBoxCoupler40.Enabled = manual(0).is_Actived And manual(2).is_Actived
-        CheckBoxCoupler41.Enabled = manual(0).is_Actived And manual(3).is_Actived
+        CheckBoxCoupler01.Enabled = manual(Pedal).is_Actived
+        CheckBoxCoupler02.Enabled = manual(Pedal).is_Actived
+        CheckBoxCoupler03.Enabled = manual(Pedal).is_Actived
+        CheckBoxCoupler07.Enabled = manual(Pedal).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler08.Enabled = manual(Pedal).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler09.Enabled = manual(Pedal).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler13.Enabled = manual(Pedal).is_Actived And manual(Swell).is_Actived
+        CheckBoxCoupler14.Enabled = manual(Pedal).is_Actived And manual(Swell).is_Actived
+        CheckBoxCoupler15.Enabled = manual(Pedal).is_Actived And manual(Swell).is_Actived
+        CheckBoxCoupler25.Enabled = manual(Pedal).is_Actived And manual(Positive).is_Actived
+        CheckBoxCoupler29.Enabled = manual(Pedal).is_Actived And manual(choir).is_Actived
+        CheckBoxCoupler34.Enabled = manual(Pedal).is_Actived
+        CheckBoxCoupler36.Enabled = manual(Pedal).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler38.Enabled = manual(Pedal).is_Actived And manual(Swell).is_Actived
+        CheckBoxCoupler39.Enabled = manual(Pedal).is_Actived And manual(Great).is_Actived
+        CheckBoxCoupler40.Enabled = manual(Pedal).is_Actived And manual(Swell).is_Actived
+        CheckBoxCoupler41.Enabled = manual(Pedal).is_Actived And manual(Positive).is_Actived
 
     End Sub
 
@@ -381,7 +379,6 @@ Partial Public Class FormMain
         ' Pitch is clamped to -9000..9000. For example, 12000 becomes 9000.
         If Val(TextBoxPitch36.Text) > 9000 Then TextBoxPitch36.Text = 9000
         If Val(TextBoxPitch36.Text) < -9000 Then TextBoxPitch36.Text = -9000
-        ' CInt rounds half to even, so "120.5" stores 120 and "121.5" stores 122.
         stopRank(activeManual, activeRank).pitch36 = CInt(Val(TextBoxPitch36.Text))
 
     End Sub
@@ -398,7 +395,7 @@ Partial Public Class FormMain
 
         ' The track bar moves in steps of one fifth, so position 7 gives a maximum tuning error of
         ' 1.4.
-        maxTuningError = Val(TrackBarTuningError.Value) / 5
+        maxTuningError = TrackBarTuningError.Value / 5
         LabelTuningError.Text = maxTuningError.ToString
 
     End Sub
@@ -421,7 +418,7 @@ Partial Public Class FormMain
             TextBoxKeyGreat.Text = "12"
             nKeys = 12
         End If
-        manual(1).numberOfKeys = nKeys
+        manual(Great).numberOfKeys = nKeys
     End Sub
 
     Private Sub TextBoxKeyPosit_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBoxKeyPosit.LostFocus
@@ -436,7 +433,7 @@ Partial Public Class FormMain
             TextBoxKeyPosit.Text = "12"
             nKeys = 12
         End If
-        manual(3).numberOfKeys = nKeys
+        manual(Positive).numberOfKeys = nKeys
 
     End Sub
 
@@ -452,7 +449,7 @@ Partial Public Class FormMain
             TextBoxKeySwell.Text = "12"
             nKeys = 12
         End If
-        manual(2).numberOfKeys = nKeys
+        manual(Swell).numberOfKeys = nKeys
 
 
     End Sub
@@ -469,7 +466,7 @@ Partial Public Class FormMain
             TextBoxKeyChoir.Text = "12"
             nKeys = 12
         End If
-        manual(4).numberOfKeys = nKeys
+        manual(choir).numberOfKeys = nKeys
 
     End Sub
 
@@ -487,7 +484,7 @@ Partial Public Class FormMain
             TextBoxKeyPedal.Text = "12"
             nKeys = 12
         End If
-        manual(0).numberOfKeys = nKeys
+        manual(Pedal).numberOfKeys = nKeys
 
     End Sub
 

@@ -8,23 +8,23 @@ Partial Public Class FormMain
     ''' COD loader sets these spinners, so a loaded count reaches the manual through them.
     ''' </summary>
     Private Sub NumericPedal_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericPedal.ValueChanged
-        manual(0).numberOfDivisionals = NumericPedal.Value
+        manual(Pedal).numberOfDivisionals = NumericPedal.Value
     End Sub
 
     Private Sub NumericGreat_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericGreat.ValueChanged
-        manual(1).numberOfDivisionals = NumericGreat.Value
+        manual(Great).numberOfDivisionals = NumericGreat.Value
     End Sub
 
     Private Sub NumericSwell_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericSwell.ValueChanged
-        manual(2).numberOfDivisionals = NumericSwell.Value
+        manual(Swell).numberOfDivisionals = NumericSwell.Value
     End Sub
 
     Private Sub NumericPositive_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericPositive.ValueChanged
-        manual(3).numberOfDivisionals = NumericPositive.Value
+        manual(Positive).numberOfDivisionals = NumericPositive.Value
     End Sub
 
     Private Sub NumericChoir_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericChoir.ValueChanged
-        manual(4).numberOfDivisionals = NumericChoir.Value
+        manual(choir).numberOfDivisionals = NumericChoir.Value
     End Sub
 
 #End Region
@@ -91,12 +91,12 @@ Partial Public Class FormMain
     ''' tremulant shows "None", whose button would take the stop off again.
     ''' </summary>
     Private Sub AllSwellWithTremulant_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuAllSwellWithTremulant.Click
-        Dim Rank As Integer
+        Dim r As Integer
         menuAllSwellWithTremulant.Checked = Not (menuAllSwellWithTremulant.Checked)
         If menuAllSwellWithTremulant.Checked = True Then
-            For Rank = 0 To structures.nbr_Of_Ranks - 1
-                structures.stopRank(2, Rank).tremulantID = manual(2).tremID
-                If structures.stopRank(2, Rank).tremulantModel = 0 Then structures.stopRank(2, Rank).tremulantModel = 1
+            For r = 0 To structures.nbr_Of_Ranks - 1
+                structures.stopRank(Swell, r).tremulantID = manual(Swell).tremID
+                If structures.stopRank(Swell, r).tremulantModel = 0 Then structures.stopRank(Swell, r).tremulantModel = 1
             Next
         End If
     End Sub
@@ -174,7 +174,7 @@ Menu_Font_Comic.Click, Menu_Font_Georgia.Click, Menu_Font_Times.Click, Menu_Font
     End Sub
 
     ''' <summary>
-    ''' The fifth label picture, in the same choice group as the four in FormMain.12.
+    ''' The fifth label picture, in the same choice group as the four in FormMain.HelpAndParameters.vb.
     ''' </summary>
     Private Sub PictureBoxLabel5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBoxLabel5.Click
         labelstyle = 45

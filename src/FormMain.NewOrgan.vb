@@ -46,7 +46,7 @@ Partial Public Class FormMain
                     .tremulantModel = 0
                     .enclosure = 0
                     .transpo = 0
-                    .reverbTail = manualBasicCode
+                    .reverbTail = 2000
                 End With
                 stopTremulantAmp(j, i) = 0
             Next

@@ -15,19 +15,17 @@ Partial Public Class FormMain
     ''' and key counts are refreshed from that data on every repaint.
     ''' </summary>
     Private Sub PanelConsole_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanelConsole.Paint
-        CheckBox_Add_Pedal.Checked = manual(0).is_Actived
-        CheckBox_Add_Great.Checked = manual(1).is_Actived
-        CheckBox_Add_Swell.Checked = manual(2).is_Actived
-        CheckBox_Add_Positive.Checked = manual(3).is_Actived
-        CheckBox_Add_Choir.Checked = manual(4).is_Actived
+        CheckBox_Add_Pedal.Checked = manual(Pedal).is_Actived
+        CheckBox_Add_Great.Checked = manual(Great).is_Actived
+        CheckBox_Add_Swell.Checked = manual(Swell).is_Actived
+        CheckBox_Add_Positive.Checked = manual(Positive).is_Actived
+        CheckBox_Add_Choir.Checked = manual(choir).is_Actived
 
-        ' numberOfKeys is assigned to Text through an implicit conversion, which Option Strict Off
-        ' allows.
-        TextBoxKeyPedal.Text = manual(0).numberOfKeys
-        TextBoxKeyGreat.Text = manual(1).numberOfKeys
-        TextBoxKeySwell.Text = manual(2).numberOfKeys
-        TextBoxKeyPosit.Text = manual(3).numberOfKeys
-        TextBoxKeyChoir.Text = manual(4).numberOfKeys
+        TextBoxKeyPedal.Text = manual(Pedal).numberOfKeys
+        TextBoxKeyGreat.Text = manual(Great).numberOfKeys
+        TextBoxKeySwell.Text = manual(Swell).numberOfKeys
+        TextBoxKeyPosit.Text = manual(Positive).numberOfKeys
+        TextBoxKeyChoir.Text = manual(choir).numberOfKeys
     End Sub
 
     ''' <summary>
@@ -572,8 +570,6 @@ ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanelParamStop.Paint
             'writes the editboxes with the values of the active stop
 
             TextBoxDisplayedName.Text = (.displayedName)
-            ' TrackBar.Value throws ArgumentOutOfRangeException if volume36 is outside the track
-            ' bar's range. The same applies to volume96 and the tremulant depth below.
             TrackBarVolume36.Value = (.volume36)
             LabelBassVolume.Text = (.volume36)
             TrackBarVolume96.Value = (.volume96)
@@ -585,8 +581,6 @@ ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanelParamStop.Paint
             TrackBarTremulantDepth.Value = stopTremulantAmp(activeManual, activeRank)
             CheckBoxIsPercussive.Checked = Rank(activeRank).isPercussive
 
-            ' NumericUpDown.Value throws ArgumentOutOfRangeException if pipesLayout is outside the
-            ' control's range.
             NumericPipesLayout.Value = stopRank(activeManual, activeRank).pipesLayout
 
             TextBoxPitch36.Text = (.pitch36)
@@ -639,8 +633,6 @@ ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanelParamStop.Paint
                 'writes the Y-Label
                 CheckBoxIsEnclosed.Checked = True
                 LabelEnclosure.Text = .enclosure
-                ' NumericUpDown.Value throws ArgumentOutOfRangeException if swellBoxModel is
-                ' outside the control's range.
                 NumericSwellBox.Value = stopRank(activeManual, activeRank).swellBoxModel
                 NumericSwellBox.Enabled = True
 
@@ -649,8 +641,6 @@ ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanelParamStop.Paint
                 'Rank is not enclosed
                 CheckBoxIsEnclosed.Checked = False
                 LabelEnclosure.Text = ""
-                ' Zero must lie within NumericSwellBox's Minimum..Maximum range, or this
-                ' assignment throws.
                 NumericSwellBox.Value = 0
                 NumericSwellBox.Enabled = False
 
@@ -725,8 +715,7 @@ CB85.MouseDown, CB84.MouseDown, CB83.MouseDown, CB82.MouseDown, CB81.MouseDown
 
         ' The stop index comes from the last two characters of the button name. For example,
         ' "cb01" gives 1 - 1 = 0 and "CB90" gives 90 - 1 = 89. Every stop button must keep a name
-        ' ending in its two-digit number, and the cb/CB prefix case does not matter. Val returns a
-        ' Double, and it is converted to Integer on assignment because Option Strict is Off.
+        ' ending in its two-digit number, and the cb/CB prefix case does not matter.
         stopnum = Val(Strings.Right(sender.name, 2)) - 1
         If e.Button = MouseButtons.Left Then
             ' The count only goes up when the button was not already orange, so clicking a lit
@@ -770,8 +759,6 @@ CB85.MouseDown, CB84.MouseDown, CB83.MouseDown, CB82.MouseDown, CB81.MouseDown
         enclose_active_stops()
         ' This stores the checkbox state into the clicked stop, which both clicks made activeRank.
         stopRank(activeManual, stopnum).isPercu = CheckBoxIsPercussive.Checked
-        ' NumericUpDown.Value throws ArgumentOutOfRangeException when the stored truncationMode
-        ' lies outside the control's Minimum..Maximum range.
         NumericTruncation.Value = stopRank(activeManual, activeRank).truncationMode
 
         'Here, we read MIDI settings

@@ -66,7 +66,7 @@ Partial Public Class FormMain
                     .withSeparateNormalRelease = If(.NormalReleaseFolder <> "", "Y", "N")
                     .withSeparateMediumRelease = If(.mediumReleaseFolder <> "", "Y", "N")
                     .withSeparateShortRelease = If(.shortReleaseFolder <> "", "Y", "N")
-                    .reverbTail = manualBasicCode.ToString
+                    .reverbTail = "2000"
                 End With
                 nbrRankInTheSet = i + 1
             End If

@@ -56,18 +56,18 @@ Partial Public Class FormMain
 
     '-----------------------------------------------------------------------------------
     Private Sub AllSwellIsEnclosed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuAllSwellEnclosed.Click
-        Dim Rank As Integer
+        Dim r As Integer
         ' The menu item toggles itself. Only turning it on changes data; turning it off leaves
         ' every enclosure as it was. Manual index 2 is used for this menu here and in
         ' enclose_active_stops.
         menuAllSwellEnclosed.Checked = Not (menuAllSwellEnclosed.Checked)
         If menuAllSwellEnclosed.Checked = True Then
             ' Covers every rank of manual 2, including stops whose box is not ticked.
-            For Rank = 0 To structures.nbr_Of_Ranks - 1
-                structures.stopRank(2, Rank).enclosure = swBoxID(2)
+            For r = 0 To structures.nbr_Of_Ranks - 1
+                structures.stopRank(Swell, r).enclosure = swBoxID(Swell)
                 ' A model of 0 becomes 1 so every enclosed stop carries a nonzero model; a model
                 ' already chosen is kept.
-                If structures.stopRank(2, Rank).swellBoxModel = 0 Then structures.stopRank(2, Rank).swellBoxModel = 1
+                If structures.stopRank(Swell, r).swellBoxModel = 0 Then structures.stopRank(Swell, r).swellBoxModel = 1
             Next
             ' Keeps the spinner at 1 or more, in line with the models just set.
             If NumericSwellBox.Value = 0 Then NumericSwellBox.Value = 1
@@ -76,13 +76,13 @@ Partial Public Class FormMain
 
     '-----------------------------------------------------------------------------------
     Private Sub AllPositiveIsEnclosed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuAllPositiveEnclosed.Click
-        Dim Rank As Integer
+        Dim r As Integer
         menuAllPositiveEnclosed.Checked = Not (menuAllPositiveEnclosed.Checked)
         If menuAllPositiveEnclosed.Checked = True Then
-            For Rank = 0 To structures.nbr_Of_Ranks - 1
+            For r = 0 To structures.nbr_Of_Ranks - 1
                 ' Same rule as the swell menu, applied to manual 3.
-                structures.stopRank(3, Rank).enclosure = swBoxID(3)
-                If structures.stopRank(3, Rank).swellBoxModel = 0 Then structures.stopRank(3, Rank).swellBoxModel = 1
+                structures.stopRank(Positive, r).enclosure = swBoxID(Positive)
+                If structures.stopRank(Positive, r).swellBoxModel = 0 Then structures.stopRank(Positive, r).swellBoxModel = 1
             Next
             If NumericSwellBox.Value = 0 Then NumericSwellBox.Value = 1
         End If
@@ -90,13 +90,13 @@ Partial Public Class FormMain
 
     '-----------------------------------------------------------------------------------
     Private Sub AllChoirIsEnclosed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuAllChoirEnclosed.Click
-        Dim Rank As Integer
+        Dim r As Integer
         menuAllChoirEnclosed.Checked = Not (menuAllChoirEnclosed.Checked)
         If menuAllChoirEnclosed.Checked = True Then
-            For Rank = 0 To structures.nbr_Of_Ranks - 1
+            For r = 0 To structures.nbr_Of_Ranks - 1
                 ' Same rule as the swell menu, applied to manual 4.
-                structures.stopRank(4, Rank).enclosure = swBoxID(4)
-                If structures.stopRank(4, Rank).swellBoxModel = 0 Then structures.stopRank(4, Rank).swellBoxModel = 1
+                structures.stopRank(choir, r).enclosure = swBoxID(choir)
+                If structures.stopRank(choir, r).swellBoxModel = 0 Then structures.stopRank(choir, r).swellBoxModel = 1
             Next
             If NumericSwellBox.Value = 0 Then NumericSwellBox.Value = 1
         End If
@@ -109,7 +109,7 @@ Partial Public Class FormMain
     Private Sub enclose_active_stops()
         With structures.stopRank(activeManual, activeRank)
 
-            If menuAllSwellEnclosed.Checked And activeManual = 2 Then
+            If menuAllSwellEnclosed.Checked And activeManual = Swell Then
                 ' The direct assignment matters when the box is already checked: setting Checked
                 ' to its current value raises no CheckedChanged, so the handler would not run.
                 ' When the box was unchecked, the handler writes the same enclosure again and also
@@ -120,14 +120,14 @@ Partial Public Class FormMain
                 ' Joint à  CheckBoxIsEnclosed_CheckedChanged
             End If
 
-            If menuAllPositiveEnclosed.Checked And activeManual = 3 Then
+            If menuAllPositiveEnclosed.Checked And activeManual = Positive Then
                 .enclosure = swBoxID(activeManual)
                 CheckBoxIsEnclosed.Checked = True
                 CheckBoxIsEnclosed.Refresh()
                 ' Joint à  CheckBoxIsEnclosed_CheckedChanged
             End If
 
-            If menuAllChoirEnclosed.Checked And activeManual = 4 Then
+            If menuAllChoirEnclosed.Checked And activeManual = choir Then
                 .enclosure = swBoxID(activeManual)
                 CheckBoxIsEnclosed.Checked = True
                 CheckBoxIsEnclosed.Refresh()
@@ -213,7 +213,7 @@ Partial Public Class FormMain
 
     Private Sub write_Custom_Organ_Settings()
 
-        Dim manual As Integer
+        Dim man As Integer
 
         With RTBox
             .Text = ""
@@ -224,13 +224,13 @@ Partial Public Class FormMain
             ' key(n) is written for every manual; the _Divisionals line only for active ones. Keys
             ' are prefixed with the manual's name, so two manuals with the same name would produce
             ' the same keys.
-            For manual = 0 To nbr_of_manuals - 1
-                .Text = .Text & vbLf & "key(" & manual & ")=" & structures.manual(manual).numberOfKeys
-                If (structures.manual(manual).is_Actived) Then
-                    .Text = .Text & vbLf & structures.manual(manual).name & "_Actived=Y"
-                    .Text = .Text & vbLf & structures.manual(manual).name & "_Divisionals=" & structures.manual(manual).numberOfDivisionals.ToString
+            For man = 0 To nbr_of_manuals - 1
+                .Text = .Text & vbLf & "key(" & man & ")=" & structures.manual(man).numberOfKeys
+                If (structures.manual(man).is_Actived) Then
+                    .Text = .Text & vbLf & structures.manual(man).name & "_Actived=Y"
+                    .Text = .Text & vbLf & structures.manual(man).name & "_Divisionals=" & structures.manual(man).numberOfDivisionals.ToString
                 Else
-                    .Text = .Text & vbLf & structures.manual(manual).name & "_Actived=N"
+                    .Text = .Text & vbLf & structures.manual(man).name & "_Actived=N"
                 End If
             Next
 
@@ -254,18 +254,18 @@ Partial Public Class FormMain
     '******************************************************************************
 
     Public Sub write_wind_settings()
-        Dim manual As Integer
+        Dim man As Integer
         With RTBox
             .Text = .Text & vbLf & "[WINDS]"
-            For manual = 0 To nbr_of_manuals - 1
-                If (structures.manual(manual).is_Actived) Then
+            For man = 0 To nbr_of_manuals - 1
+                If (structures.manual(man).is_Actived) Then
                     ' The index follows the key with no separator, e.g. "volMetresCubed2=".
                     ' Inactive manuals write no wind lines.
-                    .Text = .Text & vbLf & "volMetresCubed" & manual.ToString & "=" & structures.manual(manual).volMetresCubed
-                    .Text = .Text & vbLf & "areaMetresSquared" & manual.ToString & "=" & structures.manual(manual).areaMetresSquared
-                    .Text = .Text & vbLf & "dampingCoef" & manual.ToString & "=" & structures.manual(manual).dampingCoeff
-                    .Text = .Text & vbLf & "pressureDrop" & manual.ToString & "=" & structures.manual(manual).pressureDrop
-                    .Text = .Text & vbLf & "flowRateDiv" & manual.ToString & "=" & structures.manual(manual).flowRateDiv
+                    .Text = .Text & vbLf & "volMetresCubed" & man.ToString & "=" & structures.manual(man).volMetresCubed
+                    .Text = .Text & vbLf & "areaMetresSquared" & man.ToString & "=" & structures.manual(man).areaMetresSquared
+                    .Text = .Text & vbLf & "dampingCoef" & man.ToString & "=" & structures.manual(man).dampingCoeff
+                    .Text = .Text & vbLf & "pressureDrop" & man.ToString & "=" & structures.manual(man).pressureDrop
+                    .Text = .Text & vbLf & "flowRateDiv" & man.ToString & "=" & structures.manual(man).flowRateDiv
                 End If
             Next
         End With
@@ -273,34 +273,34 @@ Partial Public Class FormMain
 
     '******************************************************************************
     Public Sub write_ranks_settings()
-        Dim Rank As Integer
+        Dim r As Integer
 
         With RTBox
-            For Rank = 0 To nbrRankInTheSet - 1
+            For r = 0 To nbrRankInTheSet - 1
                 ' Two-digit padding, e.g. rank 7 gives "[RANK_07]"; from 100 on the number simply
                 ' grows to three digits.
-                .Text = .Text & vbLf & "[RANK_" & Format(Rank, "00") & "]"
-                .Text = .Text & vbLf & "sampleSet=" & structures.Rank(Rank).sampleSet
-                .Text = .Text & vbLf & "samplefolder=" & structures.Rank(Rank).rankFolder
-                .Text = .Text & vbLf & "rankNumber=" & structures.Rank(Rank).rankNumber
-                .Text = .Text & vbLf & "rankName=" & structures.Rank(Rank).rankName
+                .Text = .Text & vbLf & "[RANK_" & Format(r, "00") & "]"
+                .Text = .Text & vbLf & "sampleSet=" & structures.Rank(r).sampleSet
+                .Text = .Text & vbLf & "samplefolder=" & structures.Rank(r).rankFolder
+                .Text = .Text & vbLf & "rankNumber=" & structures.Rank(r).rankNumber
+                .Text = .Text & vbLf & "rankName=" & structures.Rank(r).rankName
                 ' A Boolean concatenates as "True" or "False", not as Y/N like the other flags.
-                .Text = .Text & vbLf & "percussif=" & structures.Rank(Rank).isPercussive
+                .Text = .Text & vbLf & "percussif=" & structures.Rank(r).isPercussive
                 ' ToUpper lets "y" count as well; any other value leaves the folder line out.
-                If (structures.Rank(Rank).withSeparateNormalRelease.ToUpper = "Y") Then
-                    .Text = .Text & vbLf & "releaseFolder=" & structures.Rank(Rank).NormalReleaseFolder
+                If (structures.Rank(r).withSeparateNormalRelease.ToUpper = "Y") Then
+                    .Text = .Text & vbLf & "releaseFolder=" & structures.Rank(r).NormalReleaseFolder
                 End If
-                If (structures.Rank(Rank).withSeparateMediumRelease.ToUpper = "Y") Then
-                    .Text = .Text & vbLf & "mediumReleaseFolder=" & structures.Rank(Rank).mediumReleaseFolder
-                    .Text = .Text & vbLf & "mediumDuration=" & structures.Rank(Rank).mediumDuration
+                If (structures.Rank(r).withSeparateMediumRelease.ToUpper = "Y") Then
+                    .Text = .Text & vbLf & "mediumReleaseFolder=" & structures.Rank(r).mediumReleaseFolder
+                    .Text = .Text & vbLf & "mediumDuration=" & structures.Rank(r).mediumDuration
                 End If
-                If (structures.Rank(Rank).withSeparateShortRelease.ToUpper = "Y") Then
-                    .Text = .Text & vbLf & "shortReleaseFolder=" & structures.Rank(Rank).shortReleaseFolder
-                    .Text = .Text & vbLf & "shortDuration=" & structures.Rank(Rank).shortDuration
+                If (structures.Rank(r).withSeparateShortRelease.ToUpper = "Y") Then
+                    .Text = .Text & vbLf & "shortReleaseFolder=" & structures.Rank(r).shortReleaseFolder
+                    .Text = .Text & vbLf & "shortDuration=" & structures.Rank(r).shortDuration
                 End If
 
-                .Text = .Text & vbLf & "truncationMode=" & structures.Rank(Rank).truncationMode
-                .Text = .Text & vbLf & "reverbTail=" & structures.Rank(Rank).reverbTail
+                .Text = .Text & vbLf & "truncationMode=" & structures.Rank(r).truncationMode
+                .Text = .Text & vbLf & "reverbTail=" & structures.Rank(r).reverbTail
                 .Text = .Text & vbCrLf
             Next
         End With
@@ -308,51 +308,49 @@ Partial Public Class FormMain
 
     Public Sub write_stopranks_settings()
 
-        Dim manual As Integer
+        Dim man As Integer
         Dim jrank As Integer
-        Dim bln_isTremulted As Boolean
 
         With RTBox
-            For manual = 0 To structures.nbr_of_manuals - 1
+            For man = 0 To structures.nbr_of_manuals - 1
                 For jrank = 0 To structures.nbr_Of_Ranks - 1
                     ' Only stops whose box is ticked get a section; the others are absent from the
                     ' file.
-                    bln_isTremulted = stopRank(manual, jrank).boxChecked
-                    If bln_isTremulted = True Then
+                    If stopRank(man, jrank).boxChecked Then
                         .Text = .Text & vbLf
                         ' Manual is formatted as one digit and rank as two, e.g. manual 2, rank 5
                         ' gives "[STOP_205]". Section names stay distinct only while manuals are
                         ' below 10 and ranks below 100.
-                        .Text = .Text & vbLf & "[STOP_" & Format(manual, "0") & Format(jrank, "00") & "]"
+                        .Text = .Text & vbLf & "[STOP_" & Format(man, "0") & Format(jrank, "00") & "]"
 
-                        If (structures.stopRank(manual, jrank).isStereo) Then
+                        If (structures.stopRank(man, jrank).isStereo) Then
                             .Text = .Text & vbLf & "isStereo=Y"
                         Else
                             .Text = .Text & vbLf & "isStereo=N"
                         End If
-                        .Text = .Text & vbLf & "pipesLayout=" & structures.stopRank(manual, jrank).pipesLayout
+                        .Text = .Text & vbLf & "pipesLayout=" & structures.stopRank(man, jrank).pipesLayout
                         .Text = .Text & vbLf & "checked= Y"
-                        .Text = .Text & vbLf & "displayedName=" & structures.stopRank(manual, jrank).displayedName
-                        .Text = .Text & vbLf & "volume36=" & structures.stopRank(manual, jrank).volume36
-                        .Text = .Text & vbLf & "volume96=" & structures.stopRank(manual, jrank).volume96
-                        .Text = .Text & vbLf & "pitch36=" & structures.stopRank(manual, jrank).pitch36
-                        .Text = .Text & vbLf & "pitch96=" & structures.stopRank(manual, jrank).pitch96
-                        .Text = .Text & vbLf & "transpo=" & structures.stopRank(manual, jrank).transpo
+                        .Text = .Text & vbLf & "displayedName=" & structures.stopRank(man, jrank).displayedName
+                        .Text = .Text & vbLf & "volume36=" & structures.stopRank(man, jrank).volume36
+                        .Text = .Text & vbLf & "volume96=" & structures.stopRank(man, jrank).volume96
+                        .Text = .Text & vbLf & "pitch36=" & structures.stopRank(man, jrank).pitch36
+                        .Text = .Text & vbLf & "pitch96=" & structures.stopRank(man, jrank).pitch96
+                        .Text = .Text & vbLf & "transpo=" & structures.stopRank(man, jrank).transpo
                         ' swellBoxModel is written only together with a nonzero enclosure.
-                        If stopRank(manual, jrank).enclosure <> 0 Then
-                            .Text = .Text & vbLf & "enclosure=" & structures.stopRank(manual, jrank).enclosure
-                            .Text = .Text & vbLf & "swellBoxModel=" & structures.stopRank(manual, jrank).swellBoxModel
+                        If stopRank(man, jrank).enclosure <> 0 Then
+                            .Text = .Text & vbLf & "enclosure=" & structures.stopRank(man, jrank).enclosure
+                            .Text = .Text & vbLf & "swellBoxModel=" & structures.stopRank(man, jrank).swellBoxModel
                         End If
-                        If (structures.stopRank(manual, jrank).tremulantID > 0) Then
-                            .Text = .Text & vbLf & "tremulant=" & structures.stopRank(manual, jrank).tremulantID
+                        If (structures.stopRank(man, jrank).tremulantID > 0) Then
+                            .Text = .Text & vbLf & "tremulant=" & structures.stopRank(man, jrank).tremulantID
                             ' The amplitude comes from stopTremulantAmp, not from the stopRank
                             ' entry.
-                            .Text = .Text & vbLf & "tremulantAmp=" & stopTremulantAmp(manual, jrank)
-                            .Text = .Text & vbLf & "tremulantModel=" & structures.stopRank(manual, jrank).tremulantModel
+                            .Text = .Text & vbLf & "tremulantAmp=" & stopTremulantAmp(man, jrank)
+                            .Text = .Text & vbLf & "tremulantModel=" & structures.stopRank(man, jrank).tremulantModel
                         End If
-                        ' reverbTail is written only when it differs from manualBasicCode.
-                        If (structures.stopRank(manual, jrank).reverbTail <> manualBasicCode) Then
-                            .Text = .Text & vbLf & "reverbTail=" & structures.stopRank(manual, jrank).reverbTail
+                        ' reverbTail is written only when it differs from 2000.
+                        If (structures.stopRank(man, jrank).reverbTail <> 2000) Then
+                            .Text = .Text & vbLf & "reverbTail=" & structures.stopRank(man, jrank).reverbTail
                         End If
                         .Text = .Text & vbLf
                     End If
