@@ -4,12 +4,9 @@ Option Explicit On
 Partial Public Class FormMain
     Inherits System.Windows.Forms.Form
 
-#Region "General declarations"
-#End Region
-
     Private Sub CREATE_ODF_(ByVal sender As Object, ByVal e As EventArgs) Handles Button_create_ODF.Click
         Dim index As Integer
-        Dim manual As Integer
+        Dim man As Integer
 
         ' Both forms are discarded so no earlier output survives. FormODF is used again below, so
         ' it must give a usable instance after this call.
@@ -31,15 +28,12 @@ Partial Public Class FormMain
 
         Call Activer_progressbar()
         ' This run adds 12 to 16 to the bar, depending on how many optional keyboards are checked.
-        ' Maximum must leave room for that above the value Activer_progressbar starts from,
-        ' because setting Value past Maximum throws ArgumentOutOfRangeException.
+        ' Maximum must leave room for that above the value Activer_progressbar starts from.
         ProgressBar.Value = ProgressBar.Value + 2
         'ODF CREATION STARTED BY HEADERS
         FormODF.RTB.Text = "<?xml version=""1.0"" encoding=""UTF-8""?>"
         FormODF.RTB.Text = FormODF.RTB.Text & vbLf & "<Hauptwerk FileFormat = ""CustomOrgan"" FileFormatVersion = ""4.0"">"
-        ' version must be set beforehand; calling ToString on Nothing throws
-        ' NullReferenceException.
-        FormODF.RTB.Text = FormODF.RTB.Text & vbLf & "<!-- version interne : Fenverex 2016-" & version.ToString & "-->"
+        FormODF.RTB.Text = FormODF.RTB.Text & vbLf & "<!-- version interne : Fenverex 2016-" & version & "-->"
         FormODF.RTB.Text = FormODF.RTB.Text & vbLf & "<!-- copyright : " & My.Application.Info.Copyright & "-->"
 
         'write general
@@ -71,33 +65,33 @@ Partial Public Class FormMain
 
         'PEDALE
         If CheckBox_Add_Pedal.Checked Then
-            Call write_division(0, "PEDAL", "PEDAL", structures.console.pedalStyle, 550)
+            Call write_division(Pedal, "PEDAL", "PEDAL", structures.console.pedalStyle, 550)
             ProgressBar.Value = ProgressBar.Value + 1
             Application.DoEvents()
         End If
 
         'GREAT
-        Call write_division(1, "GREAT", "Great", structures.console.kbdStyle, 240)
+        Call write_division(Great, "GREAT", "Great", structures.console.kbdStyle, 240)
         ProgressBar.Value = ProgressBar.Value + 1
         Application.DoEvents()
 
         'SWELL
         If CheckBox_Add_Swell.Checked Then
-            Call write_division(2, "SWELL", "Swell", structures.console.kbdStyle, 160)
+            Call write_division(Swell, "SWELL", "Swell", structures.console.kbdStyle, 160)
             ProgressBar.Value = ProgressBar.Value + 1
             Application.DoEvents()
         End If
 
         'POSITIV
         If CheckBox_Add_Positive.Checked Then
-            Call write_division(3, "POSITIVE", "Posit", structures.console.kbdStyle, 320)
+            Call write_division(Positive, "POSITIVE", "Posit", structures.console.kbdStyle, 320)
             ProgressBar.Value = ProgressBar.Value + 1
             Application.DoEvents()
         End If
 
         'CHOIR
         If CheckBox_Add_Choir.Checked Then
-            Call write_division(4, "CHOIR", "Choir", structures.console.kbdStyle, 80)
+            Call write_division(choir, "CHOIR", "Choir", structures.console.kbdStyle, 80)
             ProgressBar.Value = ProgressBar.Value + 1
             Application.DoEvents()
         End If
@@ -188,11 +182,11 @@ Partial Public Class FormMain
         'ENCLOSURES
         FormODF.RTB.Text = FormODF.RTB.Text & vbLf & "<ObjectList ObjectType = ""enclosure"">"
         ' With no manual needing a swell box, the enclosure list is written empty.
-        For manual = 0 To structures.nbr_of_manuals - 1
-            If structures.manual(manual).need_SwellBox Then
-                Call write_enclosure(manual)
+        For man = 0 To structures.nbr_of_manuals - 1
+            If structures.manual(man).need_SwellBox Then
+                Call write_enclosure(man)
             End If
-        Next manual
+        Next man
         FormODF.RTB.Text = FormODF.RTB.Text & vbLf & "</ObjectList>"
         ProgressBar.Value = ProgressBar.Value + 1
         Application.DoEvents()
@@ -219,8 +213,7 @@ Partial Public Class FormMain
                     rankcount += 1
                     ' Ranks are numbered from 1 across all manuals. If manual 0 checks ranks 2 and
                     ' 5 and manual 1 checks rank 2, they get 1, 2 and 3, so a rank checked on two
-                    ' manuals is written twice. Val returns 0 for text that does not start with a
-                    ' number.
+                    ' manuals is written twice.
                     Call write_rank(rankcount, structures.Rank(rankNbr).rankName, Val(structures.Rank(rankNbr).rankNumber), manID, rankNbr)
                 End If
             Next rankNbr

@@ -27,8 +27,8 @@ Partial Public Class FormMain
             ' All labels share one control style, labelstyle. Only their positions differ, taken
             ' from each manual's labelPosX and labelPosY.
             FormODF.RTB.Text += vbLf & "<CustomDisplay1_ControlStyleID>" & labelstyle & "</CustomDisplay1_ControlStyleID>"
-            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_X>" & manual(0).labelPosX & "</CustomDisplay1_PosPixels_X>"
-            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_Y>" & manual(0).labelPosY & "</CustomDisplay1_PosPixels_Y>"
+            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_X>" & manual(Pedal).labelPosX & "</CustomDisplay1_PosPixels_X>"
+            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_Y>" & manual(Pedal).labelPosY & "</CustomDisplay1_PosPixels_Y>"
             ' Only the first display is used. The second display's fields are written with empty
             ' values.
             FormODF.RTB.Text += vbLf & "<CustomDisplay2_DisplayPageID></CustomDisplay2_DisplayPageID>"
@@ -46,8 +46,8 @@ Partial Public Class FormMain
             FormODF.RTB.Text += vbLf & "<CustomDisplay1_DisplayPageID>1</CustomDisplay1_DisplayPageID>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay1_Text>GREAT</CustomDisplay1_Text>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay1_ControlStyleID>" & labelstyle & "</CustomDisplay1_ControlStyleID>"
-            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_X>" & manual(1).labelPosX & "</CustomDisplay1_PosPixels_X>"
-            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_Y>" & manual(1).labelPosY & "</CustomDisplay1_PosPixels_Y>"
+            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_X>" & manual(Great).labelPosX & "</CustomDisplay1_PosPixels_X>"
+            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_Y>" & manual(Great).labelPosY & "</CustomDisplay1_PosPixels_Y>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay2_DisplayPageID></CustomDisplay2_DisplayPageID>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay2_Text></CustomDisplay2_Text>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay2_ControlStyleID></CustomDisplay2_ControlStyleID>"
@@ -63,8 +63,8 @@ Partial Public Class FormMain
             FormODF.RTB.Text += vbLf & "<CustomDisplay1_DisplayPageID>1</CustomDisplay1_DisplayPageID>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay1_Text>SWELL</CustomDisplay1_Text>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay1_ControlStyleID>" & labelstyle & "</CustomDisplay1_ControlStyleID>"
-            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_X>" & manual(2).labelPosX & "</CustomDisplay1_PosPixels_X>"
-            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_Y>" & manual(2).labelPosY & "</CustomDisplay1_PosPixels_Y>"
+            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_X>" & manual(Swell).labelPosX & "</CustomDisplay1_PosPixels_X>"
+            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_Y>" & manual(Swell).labelPosY & "</CustomDisplay1_PosPixels_Y>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay2_DisplayPageID></CustomDisplay2_DisplayPageID>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay2_Text></CustomDisplay2_Text>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay2_ControlStyleID></CustomDisplay2_ControlStyleID>"
@@ -80,8 +80,8 @@ Partial Public Class FormMain
             FormODF.RTB.Text += vbLf & "<CustomDisplay1_DisplayPageID>1</CustomDisplay1_DisplayPageID>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay1_Text>POSITIVE</CustomDisplay1_Text>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay1_ControlStyleID>" & labelstyle & "</CustomDisplay1_ControlStyleID>"
-            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_X>" & manual(3).labelPosX & "</CustomDisplay1_PosPixels_X>"
-            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_Y>" & manual(3).labelPosY & "</CustomDisplay1_PosPixels_Y>"
+            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_X>" & manual(Positive).labelPosX & "</CustomDisplay1_PosPixels_X>"
+            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_Y>" & manual(Positive).labelPosY & "</CustomDisplay1_PosPixels_Y>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay2_DisplayPageID></CustomDisplay2_DisplayPageID>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay2_Text></CustomDisplay2_Text>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay2_ControlStyleID></CustomDisplay2_ControlStyleID>"
@@ -97,8 +97,8 @@ Partial Public Class FormMain
             FormODF.RTB.Text += vbLf & "<CustomDisplay1_DisplayPageID>1</CustomDisplay1_DisplayPageID>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay1_Text>CHOIR</CustomDisplay1_Text>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay1_ControlStyleID>" & labelstyle & "</CustomDisplay1_ControlStyleID>"
-            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_X>" & manual(4).labelPosX & "</CustomDisplay1_PosPixels_X>"
-            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_Y>" & manual(4).labelPosY & "</CustomDisplay1_PosPixels_Y>"
+            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_X>" & manual(choir).labelPosX & "</CustomDisplay1_PosPixels_X>"
+            FormODF.RTB.Text += vbLf & "<CustomDisplay1_PosPixels_Y>" & manual(choir).labelPosY & "</CustomDisplay1_PosPixels_Y>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay2_DisplayPageID></CustomDisplay2_DisplayPageID>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay2_Text></CustomDisplay2_Text>"
             FormODF.RTB.Text += vbLf & "<CustomDisplay2_ControlStyleID></CustomDisplay2_ControlStyleID>"
@@ -110,7 +110,7 @@ Partial Public Class FormMain
 
     Private Sub search_tremulant()
         'Check for tremulants, if found, create them, then add to stoptabs
-        Dim w As Integer
+        Dim total As Integer
         Dim u As Integer
         Dim r As Integer
 
@@ -121,11 +121,11 @@ Partial Public Class FormMain
         ' zero marks the manual as needing a tremulant, so one rank with tremulantID 2 and the
         ' rest at 0 gives a total of 2 and one entry.
         For r = 0 To nbr_of_manuals - 1
-            w = 0
+            total = 0
             For u = 0 To nbr_Of_Ranks - 1
-                w += stopRank(r, u).tremulantID
+                total += stopRank(r, u).tremulantID
             Next
-            If (w > 0) Then
+            If (total > 0) Then
                 ' need_Tremulant_Knob is set on both branches, so a value left over from an
                 ' earlier run is always replaced.
                 manual(r).need_Tremulant_Knob = True

@@ -10,9 +10,6 @@ Partial Public Class FormMain
     'For stops the lowest code number is the same as for couplers.
     'But different numbers are necessary. If code is used for a coupler AND a stop code like 2130 or 2132, only one result will happen, the coupler
     'Therefore use code for couplers with odd hundreds, for stops with even hundreds byond 2000
-#Region "ManualBase"
-
-#End Region
 
     ''' <summary>
     ''' Writes one stop rank, using the current rankID as both its RankID and part of its code, then
@@ -42,8 +39,7 @@ Partial Public Class FormMain
         ' and couplers.
         FormODF.RTB.Text &= vbLf & "--"
         FormODF.RTB.Text &= vbCrLf & vbCrLf
-        ' ProgressBar.Value throws ArgumentOutOfRangeException when set above Maximum, so the
-        ' caller must size Maximum for every rank and stop written.
+        ' The caller must size Maximum for every rank and stop written.
         ProgressBar.Value += 1
     End Sub
 
@@ -56,7 +52,6 @@ Partial Public Class FormMain
     Private Sub write_stop(idxman As Integer, wstop As Integer, stopCounter As Integer)
         'first, write the rank code
         'Then write the stop code
-        Dim rankName As String = Rank(wstop).rankName
         Dim percussiveEngagingSoundeffectID As String
         stopKnobIdx = rankID - 1 'write_rank_stop has already incremented the rank unique ID
 

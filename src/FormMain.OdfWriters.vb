@@ -72,11 +72,11 @@ Partial Public Class FormMain
     ''' from 1 (r08_custom_manual), pedal styles from 11 (r10_Hwk_old_pedal_style). The keyboard is
     ''' placed where the layout put it (manual().x, .y), so the y argument is not used.
     ''' </summary>
-    Private Sub write_division(ByVal index As Integer, ByVal NAME As String, ByVal shortName As String, ByVal kbdStyle As Integer, ByVal y As Integer)
+    Private Sub write_division(ByVal idxman As Integer, ByVal NAME As String, ByVal shortName As String, ByVal kbdStyle As Integer, ByVal y As Integer)
         Dim keyNoiseID As String = ""
         If KeyActionNoiseWanted Then keyNoiseID = "100"
 
-        With manual(index)
+        With manual(idxman)
             ' Same override rule as the other controls: either forced value above zero replaces
             ' both coordinates.
             If .forcedX > 0 Or .forcedY > 0 Then
@@ -85,7 +85,7 @@ Partial Public Class FormMain
             End If
             FormODF.RTB.Text &= vbLf & "--"
             FormODF.RTB.Text &= vbLf & "<division>"
-            FormODF.RTB.Text &= vbLf & "<DivisionCode>" & index & "</DivisionCode>"
+            FormODF.RTB.Text &= vbLf & "<DivisionCode>" & idxman & "</DivisionCode>"
             FormODF.RTB.Text &= vbLf & "<Name>" & NAME & "</Name>"
             FormODF.RTB.Text &= vbLf & "<ShortName>" & shortName & "</ShortName>"
             FormODF.RTB.Text &= vbLf & "<NumberOfKeys>" & .numberOfKeys & "</NumberOfKeys>"
@@ -109,7 +109,7 @@ Partial Public Class FormMain
             FormODF.RTB.Text &= vbLf & "<CustomDisplay1_Divisionals_LastDisplayedPistonPos_X>" & .divisionalsPosX2 & "</CustomDisplay1_Divisionals_LastDisplayedPistonPos_X>"
             FormODF.RTB.Text &= vbLf & "<CustomDisplay1_Divisionals_LastDisplayedPistonPos_Y>" & .divisionalsPosY & "</CustomDisplay1_Divisionals_LastDisplayedPistonPos_Y>"
             FormODF.RTB.Text &= vbLf & "<CustomDisplay1_Keyboard_DisplayPageID>1</CustomDisplay1_Keyboard_DisplayPageID>"
-            FormODF.RTB.Text &= vbLf & "<CustomDisplay1_Keyboard_KeyboardStyleID>" & kbdStyle + If(index = 0, 11, 1) & "</CustomDisplay1_Keyboard_KeyboardStyleID>"
+            FormODF.RTB.Text &= vbLf & "<CustomDisplay1_Keyboard_KeyboardStyleID>" & kbdStyle + If(idxman = Pedal, 11, 1) & "</CustomDisplay1_Keyboard_KeyboardStyleID>"
             FormODF.RTB.Text &= vbLf & "<CustomDisplay1_Keyboard_PosPixels_X>" & .x & "</CustomDisplay1_Keyboard_PosPixels_X>"
             FormODF.RTB.Text &= vbLf & "<CustomDisplay1_Keyboard_PosPixels_Y>" & .y & "</CustomDisplay1_Keyboard_PosPixels_Y>"
             FormODF.RTB.Text &= vbLf & "<CustomDisplay2_Divisionals_DisplayPageID></CustomDisplay2_Divisionals_DisplayPageID>"

@@ -10,22 +10,22 @@ Partial Public Class FormMain
 #Region "Computing stuff"
 
     Public Sub compute_zone_pedals()
-        Dim w, i As Integer
+        Dim yPedalKbd, i As Integer
 
         ' The pedal zone is pinned to the bottom-left corner, 240 high. Its y depends on screenH,
         ' so screenH must be set before this call.
         With ZonePedals : .x = 40 : .y = screenH - 240 : .w = 380 : .h = 240 : End With
 
         ' --- compute positions of divisionals in Pedals
-        w = ZonePedals.y + 120  'position of the divisionals is below the swellboxes
+        yPedalKbd = ZonePedals.y + 120  'position of the divisionals is below the swellboxes
         ' Only the pedal manual, manual(0), gets divisional positions here, and only when it is
         ' active. Otherwise its previous values are left as they are.
-        If manual(0).is_Actived Then
-            manual(0).divisionalsPosY = w + 60
+        If manual(Pedal).is_Actived Then
+            manual(Pedal).divisionalsPosY = yPedalKbd + 60
             ' The right end of the divisionals row allows 30 pixels per divisional. For example, 6
             ' divisionals end at 40 + 180 = 220.
-            manual(0).divisionalsPosX2 = ZonePedals.x + 30 * manual(0).numberOfDivisionals
-            manual(0).y = w
+            manual(Pedal).divisionalsPosX2 = ZonePedals.x + 30 * manual(Pedal).numberOfDivisionals
+            manual(Pedal).y = yPedalKbd
         End If
 
         ' count_the_enclosures is called before the swell box positions are set below.
@@ -41,8 +41,7 @@ Partial Public Class FormMain
     End Sub
 
     Public Sub compute_zone_couplers()
-        Dim i, nbrR, nbrC, maxRangee, currrentX, currrentY, limitX As Integer
-        Dim infoText As String
+        Dim i, nbrR, nbrC, currrentX, currrentY, limitX As Integer
 
         ' -- define the zone
         With ZoneCouplers
@@ -65,7 +64,6 @@ Partial Public Class FormMain
             ' Int floors the column count. 1500 / 70 = 21.4 gives 21, the same number of columns
             ' the wrap test against limitX lets through.
             nbrC = Int(.w / .gapX)
-            maxRangee = nbrC * nbrR
         End With
 
         ' load couplers positions 
@@ -85,9 +83,8 @@ Partial Public Class FormMain
         If (CheckBoxCoupler01.Checked = True) And (CheckBoxCoupler01.Enabled = True) Then
             coupler(i).x = currrentX : coupler(i).y = currrentY
             currrentX = currrentX + ZoneCouplers.gapX
-            ' In a single-line If, every statement after Then, across the colon, belongs to the
-            ' condition. The wrap resets X and moves down one row together, and only when the
-            ' cursor has passed limitX. The same holds for every coupler block below.
+            ' The wrap resets X and moves down one row together, and only when the cursor has passed
+            ' limitX. The same holds for every coupler block below.
             If currrentX > limitX Then currrentX = ZoneCouplers.x : currrentY = currrentY + ZoneCouplers.gapY
         End If
         ' i advances whether or not the coupler is placed, so CheckBoxCouplerNN always drives
@@ -361,7 +358,6 @@ Partial Public Class FormMain
                 ' unchecked. Moving the zone to x or y 0 would mark placed couplers as unchecked.
                 If (coupler(i).x > 0) And (coupler(i).y > 0) Then
                     coupler(i).checked = True  ' this is just a Flag 
-                    infoText = "Coupler " & i.ToString & "    x = " & coupler(i).x.ToString & "   y = " & coupler(i).y.ToString & vbCrLf
                 Else
                     coupler(i).checked = False
                 End If
@@ -411,7 +407,7 @@ Partial Public Class FormMain
             maxProgress = maxProgress + manual(d).numberOfStops * 3  '--- 3 de plus pour le drop, colors, texte on/off 
         Next
 
-        ' Value is set to 0 so the bar starts empty. This is within range because Minimum is 0.
+        ' Value is set to 0 so the bar starts empty.
         ProgressBar.Value = 0
         ' With no other manual checked and no stops, the maximum is 2 + 1 + 1 + 1 + 5 + 2 = 12.
         ' Checking Pedal and adding the 90 stop steps above gives 103.

@@ -47,9 +47,6 @@ Partial Public Class FormMain
     Public sampleRate As Integer = 2 '1 for 48 000  2 for 44 100
     Public activeManual As Integer = 1
     Public requiredCount As Integer = 0
-    ''' <summary>
-    ''' Bounds are upper indices, so each of these package arrays holds 11 entries (0 to 10).
-    ''' </summary>
     Public PackageID(10) As Int64
     Public packageName(10) As String
     Public packageShortName(10) As String
@@ -58,9 +55,6 @@ Partial Public Class FormMain
     Public MinimumVersion(10) As String
     Public screenW As Integer = 1016
     Public screenH As Integer = 680
-    ''' <summary>
-    ''' Holds 6 entries, indices 0 to 5.
-    ''' </summary>
     Public swBoxID(5) As Integer
     Public infosTxt As String = ""
     Public bkGroundStyle As Integer = 1
@@ -258,13 +252,10 @@ Partial Public Class FormMain
     ''' </summary>
     Private Sub Form1_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 
-        ' In VB an unset String (Nothing) also equals "", so a folder that was never assigned
-        ' opens FormPaths too.
+        ' A folder that was never assigned opens FormPaths too.
         If prefSampleSetFolder = "" Then
             FormPaths.Show()
         End If
-        ' If both folders are missing, Show runs twice on the same form. The second call only
-        ' brings it forward again.
         If prefCustomOrganFolder = "" Then
             FormPaths.Show()
 
@@ -370,9 +361,8 @@ Partial Public Class FormMain
         ' This selects customButton index 0 as the style in use at start-up.
         knobSelectedStyle = 0
 
-        ' Each entry's text box is inset from its own size. TxtRight = w - 1 and TxtBottom = h - 3
-        ' read .w and .h, so those two must be set first. For 39 x 39 the text spans x 1..38 and y
-        ' 3..36.
+        ' Each entry's text box is inset from its own size: TxtRight = w - 1 and TxtBottom = h - 3.
+        ' For 39 x 39 the text spans x 1..38 and y 3..36.
         With customButton(0)
             .w = 39
             .h = 39
@@ -383,8 +373,6 @@ Partial Public Class FormMain
             .imgOff = "Button05-White-Small-Off.bmp"
             .imgMask = "Button05-White-Small-mask.bmp"
             .txtLeft = 1
-            ' This uses the .w value assigned a few lines above. If it is moved before that line
-            ' it reads the old width.
             .TxtRight = customButton(0).w - 1
             .TxtTop = 3
             .TxtBottom = customButton(0).h - 3

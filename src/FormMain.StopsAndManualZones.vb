@@ -3,8 +3,6 @@ Option Explicit On
 Imports System
 Imports System.Drawing.Bitmap
 Imports System.Data.OleDb
-Imports Ralvolia.FormMain
-Imports Ralvolia.Utils
 
 
 Partial Public Class FormMain
@@ -248,7 +246,7 @@ Partial Public Class FormMain
     Private Sub init_stops_Infos()
         Dim section As String
         Dim key As String
-        Dim Identifier As String
+        Dim defValue As String
         Dim i As Integer, j As Integer
 
 
@@ -265,20 +263,20 @@ Partial Public Class FormMain
                         key = "volume36"
                         ' Defaults when a key is missing: -6 for both volumes, 0 for the pitches
                         ' and the tremulant amplitude.
-                        Identifier = "-6"
-                        .volume36 = read_inifile.read_ini(iniFile, section, key, Identifier)
+                        defValue = "-6"
+                        .volume36 = read_inifile.read_ini(iniFile, section, key, defValue)
                         key = "volume96"
-                        Identifier = "-6"
-                        .volume96 = read_inifile.read_ini(iniFile, section, key, Identifier)
+                        defValue = "-6"
+                        .volume96 = read_inifile.read_ini(iniFile, section, key, defValue)
                         key = "pitch36"
-                        Identifier = "0"
-                        .pitch36 = read_inifile.read_ini(iniFile, section, key, Identifier)
+                        defValue = "0"
+                        .pitch36 = read_inifile.read_ini(iniFile, section, key, defValue)
                         key = "pitch96"
-                        Identifier = "0"
-                        .pitch96 = read_inifile.read_ini(iniFile, section, key, Identifier)
+                        defValue = "0"
+                        .pitch96 = read_inifile.read_ini(iniFile, section, key, defValue)
                         key = "tremulantAmp"
-                        Identifier = "0"
-                        stopTremulantAmp(j, i) = read_inifile.read_ini(iniFile, section, key, Identifier)
+                        defValue = "0"
+                        stopTremulantAmp(j, i) = read_inifile.read_ini(iniFile, section, key, defValue)
                     End With
                 Next
 
@@ -378,13 +376,11 @@ Partial Public Class FormMain
     Public Sub move_manuals_to_center()
         Dim xPiston As Integer
         Dim xDraw As Integer
-        Dim Xcoupler As Integer
         Dim xKbd As Integer
         Dim xCentre As Integer
         Dim i, j As Integer
         Dim lab As Integer
 
-        ' "/" gives a Double, and assigning it to an Integer rounds to the nearest even number.
         ' For example, 1017 / 2 = 508.5 becomes 508. With screenW = 1016 and a keyboard width of
         ' 380, xPiston = 10 + 508 - 190 = 328.
         xCentre = screenW / 2
@@ -596,16 +592,16 @@ Partial Public Class FormMain
             ' stays the same whatever the number of manuals. With screenH = 680, h = 80 × active
             ' manuals, so gapKbd = 80. For example, with only manuals 0 and 1 active, y = 280, h =
             ' 160 and gapKbd = 80.
-            If manual(1).is_Actived = False Then
+            If manual(Great).is_Actived = False Then
                 .y += 80
             End If
-            If manual(2).is_Actived = False Then
+            If manual(Swell).is_Actived = False Then
                 .y += 80
             End If
-            If manual(3).is_Actived = False Then
+            If manual(Positive).is_Actived = False Then
                 .y += 80
             End If
-            If manual(4).is_Actived = False Then
+            If manual(choir).is_Actived = False Then
                 .y += 80
             End If
             .w = 380
@@ -631,33 +627,33 @@ Partial Public Class FormMain
 
             ' Manuals are stacked from the top, from manual 4 down to manual 1; inactive ones take
             ' no row. This method never sets manual 0's y.
-            If manual(4).is_Actived = True Then
-                manual(4).y = yStart
+            If manual(choir).is_Actived = True Then
+                manual(choir).y = yStart
                 ' Divisional pistons sit 45 pixels below the keyboard's y and take 30 pixels each
                 ' horizontally.
-                manual(4).divisionalsPosY = yStart + 45
-                manual(4).divisionalsPosX2 = .x + 30 * manual(4).numberOfDivisionals
+                manual(choir).divisionalsPosY = yStart + 45
+                manual(choir).divisionalsPosX2 = .x + 30 * manual(choir).numberOfDivisionals
                 yStart += gapKbd
             End If
 
-            If manual(3).is_Actived = True Then
-                manual(3).y = yStart
-                manual(3).divisionalsPosY = yStart + 45
-                manual(3).divisionalsPosX2 = .x + 30 * manual(3).numberOfDivisionals
+            If manual(Positive).is_Actived = True Then
+                manual(Positive).y = yStart
+                manual(Positive).divisionalsPosY = yStart + 45
+                manual(Positive).divisionalsPosX2 = .x + 30 * manual(Positive).numberOfDivisionals
                 yStart = yStart + gapKbd
             End If
 
-            If manual(2).is_Actived = True Then
-                manual(2).y = yStart
-                manual(2).divisionalsPosY = yStart + 45
-                manual(2).divisionalsPosX2 = .x + 30 * manual(2).numberOfDivisionals
+            If manual(Swell).is_Actived = True Then
+                manual(Swell).y = yStart
+                manual(Swell).divisionalsPosY = yStart + 45
+                manual(Swell).divisionalsPosX2 = .x + 30 * manual(Swell).numberOfDivisionals
                 yStart = yStart + gapKbd
             End If
 
-            If manual(1).is_Actived = True Then
-                manual(1).y = yStart
-                manual(1).divisionalsPosY = yStart + 45
-                manual(1).divisionalsPosX2 = .x + 30 * manual(1).numberOfDivisionals
+            If manual(Great).is_Actived = True Then
+                manual(Great).y = yStart
+                manual(Great).divisionalsPosY = yStart + 45
+                manual(Great).divisionalsPosX2 = .x + 30 * manual(Great).numberOfDivisionals
                 yStart = yStart + gapKbd
             End If
         End With
