@@ -70,8 +70,7 @@ Public Class CustomImg
     Private Sub ButtonLoadImage_Click(sender As Object, e As EventArgs) Handles ButtonLoadImage.Click
 
         ' Configuration the File Open dialog box & display it.
-        Dim fn As String = String.Empty
-        OpenFileDialogForImg.FileName = fn
+        OpenFileDialogForImg.FileName = String.Empty
         ' If a load check failed, this starts in the missing folder.
         OpenFileDialogForImg.InitialDirectory = customImage.path & "/"
         OpenFileDialogForImg.DefaultExt = "jpg"

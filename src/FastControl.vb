@@ -13,8 +13,7 @@ Public Class FastControl
     ''' <summary>
     ''' Holds Tag - 1 of the selected object. It is only read when the selection is a DRAWSTOP.
     ''' </summary>
-    Private objNumber1 As Integer
-    Private objNumber2 As Integer
+    Private selectedStopIdx As Integer
 
 
     ''' <summary>
@@ -43,18 +42,18 @@ Public Class FastControl
         StartPosition = FormStartPosition.CenterScreen
         Dim i As Integer
         Dim c As Point
-        Dim dim1 As Point
+        Dim pieceSize As Point
         Dim j As Integer = 0
         nbOfStops = 0
         nbOfTremulants = 0
         nbOfCouplers = 0
         nbOfManuals = 0
         nbOfLabels = 0
-        ' dim1 starts as the knob size of the selected style. The swell box loop and the generals
+        ' pieceSize starts as the knob size of the selected style. The swell box loop and the generals
         ' block overwrite it later, so any sizing that needs the knob size must come before those
         ' steps.
-        dim1.X = structures.customButton(structures.knobSelectedStyle).w
-        dim1.Y = structures.customButton(structures.knobSelectedStyle).h
+        pieceSize.X = structures.customButton(structures.knobSelectedStyle).w
+        pieceSize.Y = structures.customButton(structures.knobSelectedStyle).h
 
         ' stops
 
@@ -77,7 +76,7 @@ Public Class FastControl
                 With picturebox1
                     .Name = structures.stopKnob(i).displayedName
                     .AccessibleName = "DRAWSTOP"
-                    .Size = dim1
+                    .Size = pieceSize
                     .Visible = True
                     .AutoSize = True
                     .Location = c
@@ -145,7 +144,7 @@ Public Class FastControl
                 With picturebox1
                     .Name = "Tremulant " & i.ToString
                     .AccessibleName = "TREMULANT"
-                    .Size = dim1
+                    .Size = pieceSize
                     .AutoSize = True
                     .Location = c
                     ' The tremulant array is indexed by manual, so Tag = i points to both
@@ -204,7 +203,7 @@ Public Class FastControl
                 With picturebox1
                     .Name = structures.coupler(i).name
                     .AccessibleName = "COUPLER"
-                    .Size = dim1
+                    .Size = pieceSize
                     .Visible = True
                     .AutoSize = True
                     .Location = c
@@ -268,7 +267,7 @@ Public Class FastControl
                     .AccessibleName = "MANUAL"
                     ' Manual 0 is always drawn as the pedalboard, and every other manual as a
                     ' keyboard.
-                    If i = 0 Then
+                    If i = Manuals.i_Pedal Then
                         .Image = My.Resources.pedalboard
                     Else
                         .Image = My.Resources.keyboard
@@ -282,10 +281,10 @@ Public Class FastControl
         ' the labels
 
 
-        Dim rectangleSwellbox As New Rectangle()
+        Dim labelRect As New Rectangle()
         ' Every manual label is given a fixed 90 x 20 size.
-        rectangleSwellbox.Width = 90
-        rectangleSwellbox.Height = 20
+        labelRect.Width = 90
+        labelRect.Height = 20
         For i = 0 To structures.nbr_of_manuals - 1
             If structures.manual(i).is_Actived Then
                 c.X = structures.manual(i).labelPosX
@@ -297,7 +296,7 @@ Public Class FastControl
                 With picturebox1
                     .Visible = True
                     .AutoSize = True
-                    .Size = rectangleSwellbox.Size
+                    .Size = labelRect.Size
                     .Location = c
                     .Tag = i
                     .Name = structures.manual(i).name
@@ -334,11 +333,11 @@ Public Class FastControl
                     .Visible = True
                     .AutoSize = True
                     .Location = c
-                    ' This overwrites dim1 with the swell box size of 20 x 40. It stays that way
+                    ' This overwrites pieceSize with the swell box size of 20 x 40. It stays that way
                     ' for the generals block below.
-                    dim1.X = 20
-                    dim1.Y = 40
-                    .Size = dim1
+                    pieceSize.X = 20
+                    pieceSize.Y = 40
+                    .Size = pieceSize
                     .Tag = i
                     .Name = structures.manual(i).name
                     .AccessibleName = "SWELLBOX"
@@ -356,9 +355,9 @@ Public Class FastControl
             LabelYourGenerals.Location = c
             ' The banner is 40 px wide per general. For example, 8 generals give a banner 320 px
             ' wide and 21 px high.
-            dim1.X = structures.console.nbrOfGenerals * 40
-            dim1.Y = 21
-            LabelYourGenerals.Size = dim1
+            pieceSize.X = structures.console.nbrOfGenerals * 40
+            pieceSize.Y = 21
+            LabelYourGenerals.Size = pieceSize
             LabelYourGenerals.Text = structures.console.nbrOfGenerals.ToString & " generals"
         Else
             LabelYourGenerals.Visible = False
@@ -493,14 +492,14 @@ Public Class FastControl
             End If
             Return
         End Try
-        ' Both the forced and the current coordinates are updated. DRAWSTOP uses objNumber1 (Tag -
+        ' Both the forced and the current coordinates are updated. DRAWSTOP uses selectedStopIdx (Tag -
         ' 1). The other categories use Tag directly as the array index.
         Select Case selectedObj1.AccessibleName
             Case "DRAWSTOP"
-                structures.stopKnob(objNumber1).forcedX = c.X
-                structures.stopKnob(objNumber1).forcedY = c.Y
-                structures.stopKnob(objNumber1).x = c.X
-                structures.stopKnob(objNumber1).y = c.Y
+                structures.stopKnob(selectedStopIdx).forcedX = c.X
+                structures.stopKnob(selectedStopIdx).forcedY = c.Y
+                structures.stopKnob(selectedStopIdx).x = c.X
+                structures.stopKnob(selectedStopIdx).y = c.Y
 
             Case "TREMULANT"
                 Dim i As Integer = selectedObj1.Tag
@@ -803,12 +802,10 @@ Public Class FastControl
 
 
         selectedObj1 = sender
-        Dim t As String
-        t = selectedObj1.AccessibleName & " n° " & selectedObj1.Tag.ToString _
-           & " : " & selectedObj1.Name
-        Text = "SELECTION : " & t.ToUpper
+        Text = "SELECTION : " & (selectedObj1.AccessibleName & " n° " & selectedObj1.Tag.ToString _
+           & " : " & selectedObj1.Name).ToUpper
         ' This value is used as the stopKnob index when a drawstop is placed.
-        objNumber1 = CInt(selectedObj1.Tag) - 1
+        selectedStopIdx = CInt(selectedObj1.Tag) - 1
         ' The Hand cursor marks the selection as pending placement. FastControl_MouseDown relies
         ' on this.
         selectedObj1.Cursor = Cursors.Hand
@@ -856,7 +853,7 @@ Public Class FastControl
     ''' window. It also changes nbOfTremulants, nbOfCouplers and nbOfLabels.
     ''' </summary>
     Private Sub debug_fast_control()
-        Dim i, c, d As Integer
+        Dim i, listedCount, listedBefore As Integer
         Dim p As Point
         dbug.RTB.Text = ""
         ' The loop bounds are fixed and do not depend on the nbr_of_ counts. The arrays must hold
@@ -867,8 +864,8 @@ Public Class FastControl
             If p.X > 0 And p.Y > 0 Then
                 dbug.RTB.Text += " Stop " & i & "   x=" & p.X & "   y=" & p.Y _
                     & "   " & structures.stopKnob(i).displayedName & vbNewLine
-                c += 1
-                d = c
+                listedCount += 1
+                listedBefore = listedCount
 
             End If
         Next i
@@ -881,22 +878,22 @@ Public Class FastControl
                 p.Y = structures.tremulant(i).y
                 dbug.RTB.Text += " Tremulant " & i & "   x=" & p.X & "   y=" & p.Y _
                        & "   manual n° " & i & vbNewLine
-                c += 1
-                nbOfTremulants = c - d
+                listedCount += 1
+                nbOfTremulants = listedCount - listedBefore
             End If
         Next
 
         'Couplers
 
-        d = c
+        listedBefore = listedCount
         For i = 0 To 29
             p.X = structures.coupler(i).x
             p.Y = structures.coupler(i).y
             If p.X > 0 And p.Y > 0 Then
                 dbug.RTB.Text += " Coupler " & i & "   x=" & p.X & "   y=" & p.Y _
                        & vbNewLine
-                c += 1
-                nbOfCouplers = c - d
+                listedCount += 1
+                nbOfCouplers = listedCount - listedBefore
             End If
         Next
 
@@ -908,7 +905,7 @@ Public Class FastControl
             If p.X > 0 And p.Y > 0 Then
                 dbug.RTB.Text += " Label " & i & "   x=" & p.X & "   y=" & p.Y _
                        & vbNewLine
-                c += 1
+                listedCount += 1
                 nbOfLabels += 1
             End If
         Next

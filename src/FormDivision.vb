@@ -1,5 +1,5 @@
 Public Class FormDivision
-    Private divNbr As Integer = 1
+    Private divNbr As Integer = Manuals.ii_Great
     Private db As Single
     Private str As String
     ''' <summary>
@@ -10,7 +10,7 @@ Public Class FormDivision
         ' Great is already checked by the designer, so this raises no CheckedChanged here; its
         ' values were shown when the designer first checked it.
         RadioButtonGreat.Checked = True
-        divNbr = 1
+        divNbr = Manuals.ii_Great
         CheckBoxKeyAction.Checked = FormMain.KeyActionNoiseWanted
         CheckBoxStopAction.Checked = FormMain.StopActionNoiseWanted
         CheckBoxBlowerNoise.Checked = FormMain.blowerNoiseWanted
@@ -26,38 +26,38 @@ Public Class FormDivision
     ''' </summary>
     Private Sub RadioButtonPedal_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonPedal.CheckedChanged
         If RadioButtonPedal.Checked Then
-            divNbr = 0
+            divNbr = Manuals.i_Pedal
             ' divNbr must be set before this call, because filling the text boxes raises their
             ' TextChanged handlers, which store into manual(divNbr).
-            show_values(0)
+            show_values(Manuals.i_Pedal)
         End If
     End Sub
 
     Private Sub RadioButtonGreat_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonGreat.CheckedChanged
         If RadioButtonGreat.Checked Then
-            divNbr = 1
-            show_values(1)
+            divNbr = Manuals.ii_Great
+            show_values(Manuals.ii_Great)
         End If
     End Sub
 
     Private Sub RadioButtonSwell_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonSwell.CheckedChanged
         If RadioButtonSwell.Checked Then
-            divNbr = 2
-            show_values(2)
+            divNbr = Manuals.iii_Swell
+            show_values(Manuals.iii_Swell)
         End If
     End Sub
 
     Private Sub RadioButtonPositive_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonPositive.CheckedChanged
         If RadioButtonPositive.Checked Then
-            divNbr = 3
-            show_values(3)
+            divNbr = Manuals.iv_Positive
+            show_values(Manuals.iv_Positive)
         End If
     End Sub
 
     Private Sub RadioButtonChoir_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonChoir.CheckedChanged
         If RadioButtonChoir.Checked Then
-            divNbr = 4
-            show_values(4)
+            divNbr = Manuals.v_Choir
+            show_values(Manuals.v_Choir)
         End If
     End Sub
     ''' <summary>
@@ -93,11 +93,11 @@ Public Class FormDivision
     End Sub
 
     Private Sub Menu_SetDefaultValues_Click(sender As Object, e As EventArgs) Handles Menu_SetDefaltValues.Click
-        Set_defaultValues(0)
-        Set_defaultValues(1)
-        Set_defaultValues(2)
-        Set_defaultValues(3)
-        Set_defaultValues(4)
+        Set_defaultValues(Manuals.i_Pedal)
+        Set_defaultValues(Manuals.ii_Great)
+        Set_defaultValues(Manuals.iii_Swell)
+        Set_defaultValues(Manuals.iv_Positive)
+        Set_defaultValues(Manuals.v_Choir)
     End Sub
 
     Private Sub TextBoxCubed_TextChanged(sender As Object, e As EventArgs) Handles TextBoxCubed.TextChanged
@@ -217,19 +217,19 @@ division’s keys will trigger a random ‘pipe’ from a special rank (rankID =
         ' Only the shown division is refreshed, and its text boxes then write the same values
         ' back.
         If RadioButtonPedal.Checked Then
-            show_values(0)
+            show_values(Manuals.i_Pedal)
         End If
         If RadioButtonGreat.Checked Then
-            show_values(1)
+            show_values(Manuals.ii_Great)
         End If
         If RadioButtonSwell.Checked Then
-            show_values(2)
+            show_values(Manuals.iii_Swell)
         End If
         If RadioButtonPositive.Checked Then
-            show_values(3)
+            show_values(Manuals.iv_Positive)
         End If
         If RadioButtonChoir.Checked Then
-            show_values(4)
+            show_values(Manuals.v_Choir)
         End If
     End Sub
 
@@ -239,37 +239,37 @@ division’s keys will trigger a random ‘pipe’ from a special rank (rankID =
     Private Sub WindCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles WindCheckBox.CheckedChanged
         If RadioButtonPedal.Checked Then
             If WindCheckBox.Checked Then
-                manual(0).windEnabled = "Y"
+                manual(Manuals.i_Pedal).windEnabled = "Y"
             Else
-                manual(0).windEnabled = "N"
+                manual(Manuals.i_Pedal).windEnabled = "N"
             End If
         End If
         If RadioButtonGreat.Checked Then
             If WindCheckBox.Checked Then
-                manual(1).windEnabled = "Y"
+                manual(Manuals.ii_Great).windEnabled = "Y"
             Else
-                manual(1).windEnabled = "N"
+                manual(Manuals.ii_Great).windEnabled = "N"
             End If
         End If
         If RadioButtonSwell.Checked Then
             If WindCheckBox.Checked Then
-                manual(2).windEnabled = "Y"
+                manual(Manuals.iii_Swell).windEnabled = "Y"
             Else
-                manual(2).windEnabled = "N"
+                manual(Manuals.iii_Swell).windEnabled = "N"
             End If
         End If
         If RadioButtonPositive.Checked Then
             If WindCheckBox.Checked Then
-                manual(3).windEnabled = "Y"
+                manual(Manuals.iv_Positive).windEnabled = "Y"
             Else
-                manual(3).windEnabled = "N"
+                manual(Manuals.iv_Positive).windEnabled = "N"
             End If
         End If
         If RadioButtonChoir.Checked Then
             If WindCheckBox.Checked Then
-                manual(4).windEnabled = "Y"
+                manual(Manuals.v_Choir).windEnabled = "Y"
             Else
-                manual(4).windEnabled = "N"
+                manual(Manuals.v_Choir).windEnabled = "N"
             End If
         End If
     End Sub

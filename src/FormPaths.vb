@@ -58,7 +58,6 @@ Public Class FormPaths
             Catch
                 Label_Package.BackColor = Color.Red
             Finally
-                ' Runs on success and failure so file number 1 is released for the next write.
                 FileClose(1)
             End Try
         End If

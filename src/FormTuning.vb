@@ -27,13 +27,13 @@ Public Class FormTuning
     End Sub
 
     ''' <summary>
-    ''' Counts steps of semiTonecoeff from the lower frequency up to the higher one, rounded up. For
+    ''' Counts steps of centCoeff from the lower frequency up to the higher one, rounded up. For
     ''' example, 392 to 440 Hz gives 200.
     ''' </summary>
     Private Sub computePitch()
         Dim p1 = NumericUpDown1.Value
         Dim p2 = NumericUpDown2.Value
-        Dim semiTonecoeff As Double = 1.0005777895065548R
+        Dim centCoeff As Double = 1.0005777895065548R
         Dim cents As Integer = 0
 
         ' A zero p2 would never grow, so the second loop would never end.
@@ -42,7 +42,7 @@ Public Class FormTuning
 
         If p1 < p2 Then
             Do
-                p1 = CDec(p1 * semiTonecoeff)
+                p1 = CDec(p1 * centCoeff)
                 cents += 1
             Loop Until p1 >= p2
             LabelResult.Text = cents.ToString
@@ -55,7 +55,7 @@ Public Class FormTuning
         p2 = NumericUpDown2.Value
         If p1 > p2 Then
             Do
-                p2 = CDec(p2 * semiTonecoeff)
+                p2 = CDec(p2 * centCoeff)
                 cents += 1
             Loop Until p2 >= p1
             LabelResult.Text = (-cents).ToString
@@ -68,7 +68,7 @@ Public Class FormTuning
     End Sub
 
     ''' <summary>
-    ''' Val reads an empty field as 0. Each click adds the result again.
+    ''' Each click adds the result again.
     ''' </summary>
     Private Sub Menu_ResultInDetune36And96_Click(sender As Object, e As EventArgs) Handles Menu_ResultInDetune36And96.Click
         ' on écrit dans les champs de la window  principale

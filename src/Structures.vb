@@ -1,7 +1,3 @@
-''' <summary>
-''' These structures are value types, so reading an array element into a local copies it. Changes
-''' must be assigned back to the array.
-''' </summary>
 Module structures
 
     Public Structure structureConsole
@@ -215,8 +211,7 @@ Module structures
 
     ''' <summary>
     ''' These counts are used as array upper bounds below, so each array has count + 1 elements,
-    ''' indexed 0 to count. Module fields are initialized in order, so the counts must stay declared
-    ''' before the arrays. Changing a count afterwards does not resize the arrays.
+    ''' indexed 0 to count.
     ''' </summary>
     Public nbr_Of_Ranks As Int32 = 90
     Public nbr_of_StopRanks As Int32 = 90
@@ -224,9 +219,6 @@ Module structures
     Public nbr_of_couplers As Int32 = 44
     Public nbr_of_manuals As Int32 = 5
 
-    ''' <summary>
-    ''' 91 entries, indices 0 to 90.
-    ''' </summary>
     Public Rank(nbr_Of_Ranks) As StructureRank  ' used to store EaxisC characteristics of the rank
     ''' <summary>
     ''' Six rows (0 to 5) by 91 columns (0 to 90). The 5 is a literal and does not follow
@@ -234,26 +226,17 @@ Module structures
     ''' </summary>
     Public stopRank(5, nbr_of_StopRanks) As structureStop_Rank 'used to store the settings of console 
     Public console As structureConsole  ' to store the settings of the console
-    ''' <summary>
-    ''' Six entries, 0 to 5, because nbr_of_manuals is the upper bound.
-    ''' </summary>
     Public manual(nbr_of_manuals) As StructureManual ' used to store EaxisC characteristics of the organ
     ''' <summary>
     ''' Sized like manual, so the indices line up one to one.
     ''' </summary>
     Public tremulant(nbr_of_manuals) As StructureTremulant ' to store tremulant location; one by manual; id = idx 0 to 4 
-    ''' <summary>
-    ''' 45 entries, 0 to 44.
-    ''' </summary>
     Public coupler(nbr_of_couplers) As StructureCoupler ' used to store the coupler settings
     Public stopKnob(nbr_of_StopKnobs) As structureStopKnob ' to store the La settings of the stoprank knobs
     ''' <summary>
     ''' Sized like manual, so there is one slot per manual index, 0 to 5.
     ''' </summary>
     Public swellBox(nbr_of_manuals) As structureSwellBox
-    ''' <summary>
-    ''' Seven entries, 0 to 6.
-    ''' </summary>
     Public tremulantWaveformFileFolder(6) As String ' array where tremulant waveforms are stored
 
     Public knobSelectedStyle As Int32
@@ -265,9 +248,6 @@ Module structures
     Public ZoneCouplers As structureZone
     Public zonePedals As structureZone
     Public customImage As structureBkgroundImage
-    ''' <summary>
-    ''' Twelve entries, 0 to 11.
-    ''' </summary>
     Public customButton(11) As StructureCustomButton
     Public Grid As Int16 = 10 ' grid dimension
 

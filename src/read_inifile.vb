@@ -5,8 +5,7 @@ Module read_inifile
     ''' </summary>
     Public Function read_ini(ByVal filename As String, ByVal section As String, ByVal key As String, ByVal defvalue As String) As String
         Dim iniReader As New IniFile(filename)
-        Dim result As String = iniReader.GetString(section, key, defvalue)
-        Return result
+        Return iniReader.GetString(section, key, defvalue)
     End Function
 
 End Module
