@@ -40,7 +40,7 @@ Partial Public Class FormMain
     Public Const Positive As Integer = 3
     Public Const choir As Integer = 4
 
-    Public patternName As String
+    Public patternName As String = ""
 
     Public activeRank As Integer
 

@@ -38,6 +38,14 @@ Public Class CodSettingsTests
         Assert.True(shown.Any(Function(text) text.Contains("ALERT") AndAlso text.Contains("FENVEREX.PAT")), String.Join(vbLf, shown))
         Assert.False(structures.stopRank(Manuals.ii_Great, 1).boxChecked)
         Assert.Equal("StAnneMoseley.Pat", ProgramHost.OnUi(Function() ProgramHost.Main.patternName))
+
+        ' Right after the start no pattern is loaded yet: the same alert.
+        shown = ProgramHost.OnUi(Function() ProgramHost.NewStart(Function(started) ProgramHost.AnswerDialogs(
+            Sub() started.Menu_Load_Custom_Organ_Setting.PerformClick(),
+            Sub(dialog)
+                If dialog.Text = "Open" Then ProgramHost.TypeFileName(dialog, cod) Else ProgramHost.PressOk(dialog)
+            End Sub)))
+        Assert.True(shown.Any(Function(text) text.Contains("ALERT") AndAlso text.Contains("FENVEREX.PAT")), String.Join(vbLf, shown))
     End Sub
 
     <Fact>
