@@ -11,9 +11,12 @@ Public Class CodSettingsTests
         Return cod
     End Function
 
-    ''' <summary>Loads a .COD from the Organs menu, pressing OK on any message; returns the messages' texts.</summary>
-    Public Shared Function LoadCod(ByVal cod As String) As List(Of String)
-        Return ProgramHost.AnswerDialogs(Sub() ProgramHost.Main.Menu_Load_Custom_Organ_Setting.PerformClick(),
+    ''' <summary>
+    ''' Loads a .COD from the Organs menu of started (by default the program's FormMain), pressing
+    ''' OK on any message; returns the messages' texts.
+    ''' </summary>
+    Public Shared Function LoadCod(ByVal cod As String, Optional ByVal started As Global.Ralvolia.FormMain = Nothing) As List(Of String)
+        Return ProgramHost.AnswerDialogs(Sub() Call If(started, ProgramHost.Main).Menu_Load_Custom_Organ_Setting.PerformClick(),
                                          Sub(dialog)
                                              If dialog.Text = "Open" Then ProgramHost.TypeFileName(dialog, cod) Else ProgramHost.PressOk(dialog)
                                          End Sub)
@@ -40,11 +43,7 @@ Public Class CodSettingsTests
         Assert.Equal("StAnneMoseley.Pat", ProgramHost.OnUi(Function() ProgramHost.Main.patternName))
 
         ' Right after the start no pattern is loaded yet: the same alert.
-        shown = ProgramHost.OnUi(Function() ProgramHost.NewStart(Function(started) ProgramHost.AnswerDialogs(
-            Sub() started.Menu_Load_Custom_Organ_Setting.PerformClick(),
-            Sub(dialog)
-                If dialog.Text = "Open" Then ProgramHost.TypeFileName(dialog, cod) Else ProgramHost.PressOk(dialog)
-            End Sub)))
+        shown = ProgramHost.OnUi(Function() ProgramHost.NewStart(Function(started) LoadCod(cod, started)))
         Assert.True(shown.Any(Function(text) text.Contains("ALERT") AndAlso text.Contains("FENVEREX.PAT")), String.Join(vbLf, shown))
     End Sub
 
