@@ -29,6 +29,9 @@ Public NotInheritable Class ProgramHost
         If uiThread IsNot Nothing Then Exit Sub
         Dim dataFolder As String = Path.Combine(StartupPath, "data")
         If Directory.Exists(dataFolder) Then Directory.Delete(dataFolder, True)
+        ' Mono starts its timer thread on the first timer. xunit's runner makes its first one (Task.Delay)
+        ' as the process ends, and if that falls during Mono's shutdown, Mono aborts (exit 134). Start it now.
+        Call New System.Threading.Timer(Sub(state) Return, Nothing, Timeout.Infinite, Timeout.Infinite).Dispose()
         uiThread = New Thread(Sub() Call New Global.Ralvolia.My.MyApplication().Run(New String() {}))
         uiThread.SetApartmentState(ApartmentState.STA)
         uiThread.IsBackground = True
